@@ -379,7 +379,7 @@ Public Class frm文字検索結果
                             ' closes the book.
                             If chkCancel(frmInfo) Then Return lstRet
                         End With
-                        FindCell(oSheet, value, XlFindLookIn.xlValues, dicName, lstRet, dicRet)
+                        Me.FindCell(oSheet, value, XlFindLookIn.xlValues, dicName, lstRet, dicRet)
 
                     End If
                     If findShape Then
@@ -425,7 +425,7 @@ Public Class frm文字検索結果
                             .Refresh()
                             If chkCancel(frmInfo) Then Return lstRet
                         End With
-                        FindCell(oSheet, value, XlFindLookIn.xlComments, dicName, lstRet, dicRet)
+                        Me.FindCell(oSheet, value, XlFindLookIn.xlComments, dicName, lstRet, dicRet)
 
                     End If
                     If findFormulas Then
@@ -434,7 +434,7 @@ Public Class frm文字検索結果
                             .Refresh()
                             If chkCancel(frmInfo) Then Return lstRet
                         End With
-                        FindCell(oSheet, value, XlFindLookIn.xlFormulas, dicName, lstRet, dicRet)
+                        Me.FindCell(oSheet, value, XlFindLookIn.xlFormulas, dicName, lstRet, dicRet)
 
                     End If
 
