@@ -1,0 +1,57 @@
+''' <summary>
+''' Drives the program's forms as a user would: raises their events and answers the modal boxes
+''' (message boxes, file and colour dialogs) that come up, in the order given.
+''' </summary>
+Friend Module Ui
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    ''' <summary>The text of every modal box answered since the last Expect.</summary>
+    Friend ReadOnly Said As New List(Of String)
+    Private WithEvents Ticker As New Timer With {.Interval = 50}
+
+    ''' <summary>Queues answers for the next modal boxes; a box with no answer left is closed with OK.</summary>
+    Sub Expect(ParamArray answers As Object())
+        Said.Clear()
+        Ui.Answers.Clear()
+        For Each answer As Object In answers
+            If TypeOf answer Is DialogResult Then
+                Dim result As DialogResult = CType(answer, DialogResult)
+                Ui.Answers.Enqueue(Sub(box) box.DialogResult = result)
+            Else
+                Ui.Answers.Enqueue(CType(answer, Action(Of Form)))
+            End If
+        Next
+        Ticker.Start()
+    End Sub
+
+    Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not box.Modal OrElse Not box.Visible Then Continue For
+            Dim message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Said.Add(If(message Is Nothing, box.Text, CStr(message.GetValue(box))))
+            If Answers.Count = 0 Then
+                box.DialogResult = DialogResult.OK
+            Else
+                Answers.Dequeue()(box)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Raises a control's event through its protected On... method, as a click or drop would.</summary>
+    Sub Fire(control As Control, eventName As String, args As EventArgs)
+        control.GetType().GetMethod("On" & eventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
+                                    Nothing, {args.GetType()}, Nothing).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>Drops files and folders on a control.</summary>
+    Sub Drop(control As Control, ParamArray paths As String())
+        Dim data As New DataObject(DataFormats.FileDrop, paths)
+        Fire(control, "DragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Sub
+
+    ''' <summary>Shows a form and lets it handle its Load and first paint.</summary>
+    Function Open(Of T As Form)(form As T) As T
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+End Module
