@@ -3,7 +3,7 @@
 # under Mono inside Xvfb. Exits non-zero when the build or any test fails.
 set -euo pipefail
 cd "$(dirname "$0")/.."
-dotnet build tests/ExcelTools.Tests -o build/tests -nologo -v q
+dotnet build tests/ExcelTools.Tests -o build/tests -nologo -v q -clp:ErrorsOnly
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e
 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
