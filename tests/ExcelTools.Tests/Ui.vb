@@ -6,6 +6,7 @@ Friend Module Ui
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
     ''' <summary>The text of every modal box answered since the last Expect.</summary>
     Friend ReadOnly Said As New List(Of String)
+    Private ReadOnly Answered As New HashSet(Of Form)
     Private WithEvents Ticker As New Timer With {.Interval = 50}
 
     ''' <summary>Queues answers for the next modal boxes; a box with no answer left is closed with OK.</summary>
@@ -25,7 +26,7 @@ Friend Module Ui
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If Not box.Modal OrElse Not box.Visible Then Continue For
+            If Not box.Modal OrElse Not box.Visible OrElse Not Answered.Add(box) Then Continue For
             Dim message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Said.Add(If(message Is Nothing, box.Text, CStr(message.GetValue(box))))
             If Answers.Count = 0 Then
@@ -35,6 +36,36 @@ Friend Module Ui
             End If
         Next
     End Sub
+
+    ''' <summary>Answers a file dialog: types the paths into its file name box and presses Open or Save.</summary>
+    Function ChooseFiles(ParamArray paths As String()) As Action(Of Form)
+        Return Sub(box)
+                   Dim controls As List(Of Control) = Descendants(box)
+                   controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text =
+                       If(paths.Length = 1, paths(0), String.Join(" ", paths.Select(Function(p) """" & p & """")))
+                   controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Answers a colour dialog: clicks the swatch of that colour and presses OK.</summary>
+    Function PickColor(color As Drawing.Color) As Action(Of Form)
+        Return Sub(box)
+                   Dim controls As List(Of Control) = Descendants(box)
+                   Dim swatch As Control = controls.First(
+                       Function(c) c.GetType().Name = "SmallColorControl" AndAlso
+                                   CType(c.GetType().GetField("internalcolor", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c), Drawing.Color).ToArgb() = color.ToArgb())
+                   Fire(swatch, "Click", EventArgs.Empty)
+                   controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+               End Sub
+    End Function
+
+    Private Function Descendants(control As Control) As List(Of Control)
+        Dim found As New List(Of Control) From {control}
+        For Each child As Control In control.Controls
+            found.AddRange(Descendants(child))
+        Next
+        Return found
+    End Function
 
     ''' <summary>Raises a control's event through its protected On... method, as a click or drop would.</summary>
     Sub Fire(control As Control, eventName As String, args As EventArgs)

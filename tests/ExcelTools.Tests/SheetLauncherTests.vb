@@ -1,0 +1,59 @@
+Public Class SheetLauncherTests
+    Private ReadOnly Folder As String = Books.NewFolder()
+
+    <Fact>
+    Sub ListsTheSheetsOfDroppedBooksAndOpensAHiddenOne()
+        Books.Make(Path.Combine(Folder, "a.xlsx"), {"売上", "隠し"}, Sub(book) book.SetSheetHidden(1, SheetState.Hidden))
+        Books.Make(Path.Combine(Folder, "b.xlsx"), {"Sheet1"})
+        File.WriteAllText(Path.Combine(Folder, "memo.txt"), "")
+        Dim form = Ui.Open(New ExcelTools.frmシートランチャー())
+        Dim shown As New StringWriter()
+        Dim standardOutput As TextWriter = Console.Out
+        Try
+            Ui.Drop(form.lstファイル, Folder)
+            Ui.Drop(form.lstファイル, Path.Combine(Folder, "a.xlsx"))
+            Assert.Equal({"a.xlsx", "b.xlsx"}, form.lstファイル.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(n) n))
+
+            form.btnシート一覧作成.PerformClick()
+            Ui.Fire(form.lstシート, "ColumnClick", New ColumnClickEventArgs(0))
+            Ui.Fire(form.lstシート, "ColumnClick", New ColumnClickEventArgs(0))
+            Dim rows = form.lstシート.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+            Assert.Equal({"隠し|a.xlsx|" & Folder & "|*", "売上|a.xlsx|" & Folder & "|", "Sheet1|b.xlsx|" & Folder & "|"}, rows)
+
+            form.lstシート.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "隠し").Selected = True
+            Console.SetOut(shown)
+            Ui.Expect(DialogResult.Yes)
+            form.btnシートを開く.PerformClick()
+            Assert.Equal({"隠しシートですが隠しシートを表示して開きますか？"}, Ui.Said)
+            Assert.EndsWith("Excel: a.xlsx [隠し] $A$1", shown.ToString().Trim())
+        Finally
+            Console.SetOut(standardOutput)
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub RefusesAnEmptyListAndAListedFileThatIsGone()
+        Dim form = Ui.Open(New ExcelTools.frmシートランチャー())
+        Try
+            Ui.Expect()
+            form.btnシート一覧作成.PerformClick()
+            Assert.Equal({"ファイルを追加して下さい。"}, Ui.Said)
+
+            Dim gone As String = Books.Make(Path.Combine(Folder, "gone.xlsx"), {"Sheet1"})
+            Ui.Expect(Ui.ChooseFiles(gone))
+            form.btn追加.PerformClick()
+            File.Delete(gone)
+            Ui.Expect()
+            form.btnシート一覧作成.PerformClick()
+            Assert.Equal({"ファイルが存在しません。" & vbCrLf & "[" & gone & "]"}, Ui.Said)
+
+            Ui.Expect(DialogResult.Yes)
+            form.btn一覧クリア.PerformClick()
+            Assert.Equal({"一覧をクリアしますか？"}, Ui.Said)
+            Assert.Empty(form.lstファイル.Items)
+        Finally
+            form.Close()
+        End Try
+    End Sub
+End Class
