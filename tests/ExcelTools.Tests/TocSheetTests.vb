@@ -42,4 +42,52 @@ Public Class TocSheetTests
             form.Close()
         End Try
     End Sub
+
+    <Fact>
+    Sub RefusesWhatItChecksAndLeavesTheBookUnchanged()
+        Dim folder As String = Books.NewFolder()
+        Dim fileName As String = Books.Make(Path.Combine(folder, "book.xlsx"), {"目次", "Data"})
+        Dim before As Byte() = File.ReadAllBytes(fileName)
+        Dim form = Ui.Open(New ExcelTools.frm目次シート作成())
+        Try
+            Dim refusal = Function(name As String, sheetName As String) As String
+                              form.txtファイル名.Text = name
+                              form.txtシート名.Text = sheetName
+                              Ui.Expect(DialogResult.Yes)
+                              form.btnファイルに目次シート追加.PerformClick()
+                              Return Ui.Said.Last()
+                          End Function
+            Assert.Equal("ファイル名を指定して下さい。", refusal("", "目次"))
+            Assert.Equal("シート名を指定して下さい。", refusal(fileName, ""))
+            Assert.Equal("ファイルが存在しません。" & vbCrLf & "[" & fileName & ".bak]", refusal(fileName & ".bak", "目次"))
+            Assert.Equal("既に存在するシート名です。", refusal(fileName, "目次"))
+            Assert.Equal(before, File.ReadAllBytes(fileName))
+            File.SetAttributes(fileName, FileAttributes.ReadOnly)
+            Assert.Equal("読み取り専用ファイルです。" & vbCrLf & "[" & fileName & "]", refusal(fileName, "新目次"))
+            Assert.Equal(before, File.ReadAllBytes(fileName))
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub DeletesTheSelectedSheets()
+        Dim fileName As String = Books.Make(Path.Combine(Books.NewFolder(), "book.xlsx"), {"A", "B", "C"})
+        Dim form = Ui.Open(New ExcelTools.frm目次シート作成())
+        Try
+            form.txtファイル名.Text = fileName
+            form.btnシート一覧更新.PerformClick()
+            form.lstシート一覧.SetSelected(0, True)
+            form.lstシート一覧.SetSelected(2, True)
+            Ui.Expect(DialogResult.Yes)
+            form.btn選択シート削除.PerformClick()
+            Assert.Equal({"選択したシートを削除しますか？"}, Ui.Said)
+            Assert.Equal({"B"}, form.lstシート一覧.Items.Cast(Of String))
+            Dim book As IWorkbook = Books.Read(fileName)
+            Assert.Equal(1, book.NumberOfSheets)
+            Assert.Equal("B", book.GetSheetName(0))
+        Finally
+            form.Close()
+        End Try
+    End Sub
 End Class
