@@ -268,7 +268,9 @@ Public Class Hyperlinks
             link.Address = place
         Else
             link.Address = Address
-            If place <> "" Then link.TextMark = place
+            ' NPOI keeps the place of an .xlsx link in Location; its TextMark is not implemented there.
+            If place <> "" AndAlso TypeOf link Is XSSFHyperlink Then CType(link, XSSFHyperlink).Location = place
+            If place <> "" AndAlso TypeOf link Is HSSFHyperlink Then link.TextMark = place
         End If
         Anchor.Value = If(TextToDisplay, Address & If(place = "", "", "#" & place))
         Anchor.GetCell(True).Hyperlink = link
@@ -292,13 +294,18 @@ Public Class Hyperlink
 
     Public ReadOnly Property Address As String
         Get
-            Return If(m_link.Type = HyperlinkType.Document, "", m_link.Address)
+            If m_link.Type = HyperlinkType.Document Then Return ""
+            ' NPOI reads an .xlsx link's address with "#" and its place appended.
+            Dim place As String = SubAddress
+            If place <> "" AndAlso m_link.Address.EndsWith("#" & place) Then Return m_link.Address.Substring(0, m_link.Address.Length - place.Length - 1)
+            Return m_link.Address
         End Get
     End Property
 
     Public ReadOnly Property SubAddress As String
         Get
-            Return If(m_link.Type = HyperlinkType.Document, m_link.Address, If(m_link.TextMark, ""))
+            If m_link.Type = HyperlinkType.Document Then Return m_link.Address
+            Return If(If(TryCast(m_link, XSSFHyperlink)?.Location, m_link.TextMark), "")
         End Get
     End Property
 
