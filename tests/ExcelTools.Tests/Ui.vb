@@ -29,11 +29,9 @@ Friend Module Ui
             If Not box.Modal OrElse Not box.Visible OrElse Not Answered.Add(box) Then Continue For
             Dim message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Said.Add(If(message Is Nothing, box.Text, CStr(message.GetValue(box))))
-            If Answers.Count = 0 Then
-                box.DialogResult = DialogResult.OK
-            Else
-                Answers.Dequeue()(box)
-            End If
+            Dim answer As Action(Of Form) = If(Answers.Count = 0, Sub(unexpected) unexpected.DialogResult = DialogResult.OK, Answers.Dequeue())
+            ' Posted, so that an answer that opens another modal box is not inside this tick.
+            box.BeginInvoke(answer, box)
         Next
     End Sub
 
