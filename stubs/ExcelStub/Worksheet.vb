@@ -305,7 +305,8 @@ Public Class Hyperlink
     Public ReadOnly Property SubAddress As String
         Get
             If m_link.Type = HyperlinkType.Document Then Return m_link.Address
-            Return If(If(TryCast(m_link, XSSFHyperlink)?.Location, m_link.TextMark), "")
+            Dim xlsxLink = TryCast(m_link, XSSFHyperlink)
+            Return If(If(xlsxLink Is Nothing, m_link.TextMark, xlsxLink.Location), "")
         End Get
     End Property
 
