@@ -44,8 +44,7 @@ Public Class ExtractTests
             Assert.Equal({"数式||$A$2|0|=A1*2|", "数式||$A$3|0|=SUM(A1:A2)|", "リンク||$B$1|'S1'!A1||",
                           "入力規則||$C$1|||日付", "入力規則||$C$2|||数値", "入力規則||$C$3|||長さ指定", "入力規則||$C$4|||リスト", "入力規則||$C$5|||",
                           "名前定義|Total|$A$3|||", "名前定義|Area|$A$1:$B$2|||"},
-                         results.lvwFindResult.Items.Cast(Of ListViewItem).Select(
-                             Function(item) String.Join("|", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(4).Select(Function(s) s.Text))))
+                         Ui.ResultRows(results))
         Finally
             results?.Close()
             form.Close()

@@ -22,11 +22,6 @@ Public Class SearchTests
             End Sub)
     End Function
 
-    Private Function Rows(results As ExcelTools.frm文字検索結果) As IEnumerable(Of String)
-        Return results.lvwFindResult.Items.Cast(Of ListViewItem).Select(
-            Function(item) String.Join("|", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(4).Select(Function(s) s.Text)))
-    End Function
-
     <Fact>
     Sub FindsTheTextInCellsShapesCommentsFormulasAndLinks()
         Dim fileName As String = MakeBook()
@@ -47,7 +42,7 @@ Public Class SearchTests
             results = Application.OpenForms.OfType(Of ExcelTools.frm文字検索結果).Single()
             Assert.Equal("book.xlsx 検索文字：apple 対象： セル コメント 図形 リンク 式", results.Text)
             Assert.Equal({"セル||$A$1|Apple pie||", "図形|Shape 1|$D$4|apple box||", "コメント||$C$3|apple note||",
-                          "数式||$B$2|0|=LEN(""apple"")|", "リンク||$E$5|apple.xlsx||"}, Rows(results))
+                          "数式||$B$2|0|=LEN(""apple"")|", "リンク||$E$5|apple.xlsx||"}, Ui.ResultRows(results))
             Assert.Equal("5", results.lbl検索件数.Text)
             Assert.Equal({"book.xlsx", "S1", Folder, ""}, results.lvwFindResult.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(s) s.Text))
             Assert.Contains("apple", form.cmbSearchString.Items.Cast(Of String))

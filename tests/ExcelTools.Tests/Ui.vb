@@ -77,6 +77,12 @@ Friend Module Ui
         Fire(control, "DragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
+    ''' <summary>The rows of a results window from the kind column on: kind|name|address|value|formula|remark.</summary>
+    Function ResultRows(results As ExcelTools.frm文字検索結果) As IEnumerable(Of String)
+        Return results.lvwFindResult.Items.Cast(Of ListViewItem).Select(
+            Function(item) String.Join("|", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(4).Select(Function(s) s.Text)))
+    End Function
+
     ''' <summary>Shows a form and lets it handle its Load and first paint.</summary>
     Function Open(Of T As Form)(form As T) As T
         form.Show()
