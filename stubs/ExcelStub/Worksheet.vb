@@ -211,8 +211,9 @@ Public Class Tab
             Dim xlsxSheet = TryCast(m_sheet.Sheet, XSSFSheet)
             If xlsxSheet IsNot Nothing Then
                 If xlsxSheet.TabColor IsNot Nothing Then rgb = xlsxSheet.TabColor.RGB
-            ElseIf m_sheet.Sheet.TabColorIndex <> HSSFColor.Automatic.Index Then
-                rgb = CType(m_sheet.Book.Book, HSSFWorkbook).GetCustomPalette().GetColor(m_sheet.Sheet.TabColorIndex).RGB
+            Else
+                ' An .xls tab colour is a palette index; "automatic" (127) lies outside the palette.
+                rgb = CType(m_sheet.Book.Book, HSSFWorkbook).GetCustomPalette().GetColor(m_sheet.Sheet.TabColorIndex)?.RGB
             End If
             If rgb Is Nothing Then Return 0
             Return rgb(0) + rgb(1) * 256 + rgb(2) * 65536
@@ -235,7 +236,7 @@ Public Class Tab
             If xlsxSheet IsNot Nothing Then
                 If xlsxSheet.GetCTWorksheet().sheetPr IsNot Nothing Then xlsxSheet.GetCTWorksheet().sheetPr.tabColor = Nothing
             Else
-                m_sheet.Sheet.TabColorIndex = HSSFColor.Automatic.Index
+                CType(m_sheet.Sheet, HSSFSheet).IsAutoTabColor = True
             End If
         End Set
     End Property
