@@ -61,10 +61,6 @@ Public Class Range
             ElseIf TypeOf value Is String Then
                 Dim text As String = CStr(value)
                 cell.SetCellValue(If(text.StartsWith("'"), text.Substring(1), text))
-            ElseIf TypeOf value Is Boolean Then
-                cell.SetCellValue(CBool(value))
-            ElseIf TypeOf value Is Date Then
-                cell.SetCellValue(CDate(value))
             Else
                 cell.SetCellValue(CDbl(value))
             End If

@@ -176,11 +176,10 @@ Public Class PageSetup
         End Set
     End Property
 
-    ''' <summary>False fits the sheet to FitToPagesWide by FitToPagesTall pages; a number is a scale.</summary>
-    Public WriteOnly Property Zoom As Object
-        Set(ByVal value As Object)
-            m_sheet.Sheet.FitToPage = TypeOf value Is Boolean AndAlso Not CBool(value)
-            If Not m_sheet.Sheet.FitToPage Then m_sheet.Sheet.PrintSetup.Scale = CShort(value)
+    ''' <summary>False fits the sheet to FitToPagesWide by FitToPagesTall pages.</summary>
+    Public WriteOnly Property Zoom As Boolean
+        Set(ByVal value As Boolean)
+            m_sheet.Sheet.FitToPage = Not value
         End Set
     End Property
 

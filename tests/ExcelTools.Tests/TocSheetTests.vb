@@ -35,6 +35,8 @@ Public Class TocSheetTests
             Assert.Equal({"2", "2_Data", "", "", "非表示シート"}, Enumerable.Range(2, 5).Select(Function(c) Books.Text(toc, 6, c)))
             Assert.Equal({"3", "3_Calc", "", "計算", ""}, Enumerable.Range(2, 5).Select(Function(c) Books.Text(toc, 7, c)))
             Assert.Equal("'3_Calc'!A1", toc.GetHyperlink(6, 2).Address)
+            Assert.Equal({1, 10}, {CInt(toc.PrintSetup.FitWidth), CInt(toc.PrintSetup.FitHeight)})
+            Assert.True(toc.FitToPage)
             Assert.Equal("戻る", Books.Text(book.GetSheet("3_Calc"), 3, 3))
             Assert.Equal("'目次'!A1", book.GetSheet("3_Calc").GetHyperlink(2, 2).Address)
             Assert.Single(Directory.GetFiles(folder, "book.xlsx_*.xlsx"))
