@@ -12,9 +12,8 @@ Public Class Application
     Public Property AutomationSecurity As Integer = 1
     Public Property Visible As Boolean
     Public ReadOnly Property Workbooks As Workbooks
-    ''' <summary>The last Find's settings, which FindNext goes on with.</summary>
-    Friend FindWhat As String
-    Friend FindLookIn, FindLookAt As Integer
+    ''' <summary>The cells the last Find matched, row by row, which FindNext goes on through.</summary>
+    Friend FindMatches As List(Of CellAddress)
 
     Public Sub New()
         Workbooks = New Workbooks(Me)

@@ -147,30 +147,19 @@ Public Class Range
     ''' Nothing when none does. Case is ignored; * and ? are wildcards.
     ''' </summary>
     Public Function Find(ByVal What As String, Optional ByVal LookIn As Integer = -4163, Optional ByVal LookAt As Integer = 2) As Range
-        With m_sheet.Book.App
-            .FindWhat = What
-            .FindLookIn = LookIn
-            .FindLookAt = LookAt
-        End With
-        Return FindNext(New Range(m_sheet, m_firstRow, m_firstColumn, m_firstRow, m_firstColumn))
-    End Function
-
-    ''' <summary>Goes on with the last Find's settings, which the application keeps as Excel does.</summary>
-    Public Function FindNext(ByVal After As Range) As Range
-        Dim app As Application = m_sheet.Book.App
-        Dim pattern As String = Regex.Escape(app.FindWhat).Replace("\*", ".*").Replace("\?", ".")
-        If app.FindLookAt = 1 Then pattern = "^" & pattern & "$"
+        Dim pattern As String = Regex.Escape(What).Replace("\*", ".*").Replace("\?", ".")
+        If LookAt = 1 Then pattern = "^" & pattern & "$"
         Dim matcher As New Regex(pattern, RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 
         Dim found As New List(Of CellAddress)
-        If app.FindLookIn = -4144 Then
+        If LookIn = -4144 Then
             For Each note As KeyValuePair(Of CellAddress, IComment) In m_sheet.Sheet.GetCellComments()
                 If matcher.IsMatch(note.Value.String.String) Then found.Add(note.Key)
             Next
         Else
             For Each cell As ICell In m_sheet.AllCells()
                 Dim text As String
-                If app.FindLookIn = -4123 AndAlso cell.CellType = CellType.Formula Then
+                If LookIn = -4123 AndAlso cell.CellType = CellType.Formula Then
                     text = "=" & cell.CellFormula
                 Else
                     text = ShownText(cell)
@@ -178,11 +167,17 @@ Public Class Range
                 If text <> "" AndAlso matcher.IsMatch(text) Then found.Add(New CellAddress(cell))
             Next
         End If
-        Dim inside = found.Where(Function(a) a.Row >= m_firstRow AndAlso a.Row <= m_lastRow AndAlso a.Column >= m_firstColumn AndAlso a.Column <= m_lastColumn).
-                           OrderBy(Function(a) a.Row).ThenBy(Function(a) a.Column).ToList()
-        If inside.Count = 0 Then Return Nothing
-        Dim nextOne As CellAddress = inside.FirstOrDefault(Function(a) a.Row > After.m_firstRow OrElse (a.Row = After.m_firstRow AndAlso a.Column > After.m_firstColumn))
-        If nextOne Is Nothing Then nextOne = inside(0)
+        m_sheet.Book.App.FindMatches = found.Where(Function(a) a.Row >= m_firstRow AndAlso a.Row <= m_lastRow AndAlso a.Column >= m_firstColumn AndAlso a.Column <= m_lastColumn).
+                                             OrderBy(Function(a) a.Row).ThenBy(Function(a) a.Column).ToList()
+        Return FindNext(New Range(m_sheet, m_firstRow, m_firstColumn, m_firstRow, m_firstColumn))
+    End Function
+
+    ''' <summary>Goes on through the last Find's matches, which the application keeps as Excel does.</summary>
+    Public Function FindNext(ByVal After As Range) As Range
+        Dim matches As List(Of CellAddress) = m_sheet.Book.App.FindMatches
+        If matches.Count = 0 Then Return Nothing
+        Dim nextOne As CellAddress = matches.FirstOrDefault(Function(a) a.Row > After.m_firstRow OrElse (a.Row = After.m_firstRow AndAlso a.Column > After.m_firstColumn))
+        If nextOne Is Nothing Then nextOne = matches(0)
         Return New Range(m_sheet, nextOne.Row, nextOne.Column, nextOne.Row, nextOne.Column)
     End Function
 End Class
