@@ -56,12 +56,12 @@ Public Class Range
         End Get
         Set(ByVal value As Object)
             Dim cell As ICell = GetCell(True)
-            If value Is Nothing Then
-                cell.SetBlank()
-            ElseIf TypeOf value Is String Then
+            ' Blanked first: NPOI keeps the old text of an inline-string cell when text is written over it.
+            cell.SetBlank()
+            If TypeOf value Is String Then
                 Dim text As String = CStr(value)
                 cell.SetCellValue(If(text.StartsWith("'"), text.Substring(1), text))
-            Else
+            ElseIf value IsNot Nothing Then
                 cell.SetCellValue(CDbl(value))
             End If
         End Set

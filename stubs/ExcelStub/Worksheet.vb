@@ -38,6 +38,7 @@ Public Class Worksheet
             Return -1
         End Get
         Set(ByVal value As Object)
+            If (CInt(value) = 0 OrElse CInt(value) = 2) AndAlso IsLastVisible() Then Throw Application.Fail("最後の表示シートは非表示にできません。")
             Select Case CInt(value)
                 Case 0 : Book.Book.SetSheetHidden(Index - 1, SheetState.Hidden)
                 Case 2 : Book.Book.SetSheetHidden(Index - 1, SheetState.VeryHidden)
@@ -46,7 +47,15 @@ Public Class Worksheet
         End Set
     End Property
 
+    ''' <summary>True for the one visible sheet of the book, which Excel neither hides nor deletes.</summary>
+    Private Function IsLastVisible() As Boolean
+        If CInt(Visible) <> -1 Then Return False
+        Return Enumerable.Range(0, Book.Book.NumberOfSheets).All(Function(i) i = Index - 1 OrElse Book.Book.IsSheetHidden(i) OrElse Book.Book.IsSheetVeryHidden(i))
+    End Function
+
+    ''' <summary>A hidden or very hidden sheet is refused, as in Excel.</summary>
     Public Sub Activate()
+        If CInt(Visible) <> -1 Then Throw Application.Fail("非表示のシートは選択できません。[" & Name & "]")
         Book.Book.SetActiveSheet(Index - 1)
         Book.Book.SetSelectedTab(Index - 1)
         Book.App.Show(Book, Me, If(Sheet.ActiveCell Is Nothing, "A1", Sheet.ActiveCell.FormatAsString()))
@@ -57,7 +66,7 @@ Public Class Worksheet
     End Sub
 
     Public Sub Delete()
-        If Book.Book.NumberOfSheets = 1 Then Throw Application.Fail("最後のシートは削除できません。")
+        If IsLastVisible() Then Throw Application.Fail("最後の表示シートは削除できません。")
         Book.Book.RemoveSheetAt(Index - 1)
     End Sub
 
@@ -212,7 +221,8 @@ Public Class Tab
                 If xlsxSheet.TabColor IsNot Nothing Then rgb = xlsxSheet.TabColor.RGB
             Else
                 ' An .xls tab colour is a palette index; "automatic" (127) lies outside the palette.
-                rgb = CType(m_sheet.Book.Book, HSSFWorkbook).GetCustomPalette().GetColor(m_sheet.Sheet.TabColorIndex)?.RGB
+                Dim record As SheetExtRecord = XlsTabRecord(False)
+                If record IsNot Nothing Then rgb = CType(m_sheet.Book.Book, HSSFWorkbook).GetCustomPalette().GetColor(record.TabColorIndex)?.RGB
             End If
             If rgb Is Nothing Then Return 0
             Return rgb(0) + rgb(1) * 256 + rgb(2) * 65536
@@ -223,7 +233,7 @@ Public Class Tab
             If xlsxSheet IsNot Nothing Then
                 xlsxSheet.TabColor = New XSSFColor(rgb)
             Else
-                m_sheet.Sheet.TabColorIndex = CType(m_sheet.Book.Book, HSSFWorkbook).GetCustomPalette().FindSimilarColor(rgb(0), rgb(1), rgb(2)).Indexed
+                XlsTabRecord(True).TabColorIndex = CType(m_sheet.Book.Book, HSSFWorkbook).GetCustomPalette().FindSimilarColor(rgb(0), rgb(1), rgb(2)).Indexed
             End If
         End Set
     End Property
@@ -235,10 +245,24 @@ Public Class Tab
             If xlsxSheet IsNot Nothing Then
                 If xlsxSheet.GetCTWorksheet().sheetPr IsNot Nothing Then xlsxSheet.GetCTWorksheet().sheetPr.tabColor = Nothing
             Else
-                CType(m_sheet.Sheet, HSSFSheet).IsAutoTabColor = True
+                XlsTabRecord(True).IsAutoColor = True
             End If
         End Set
     End Property
+
+    ''' <summary>
+    ''' The record that holds an .xls sheet's tab colour. Books from other writers may lack it, and
+    ''' NPOI's own TabColorIndex then fails; on request one is added before the sheet's last record (EOF).
+    ''' </summary>
+    Private Function XlsTabRecord(ByVal create As Boolean) As SheetExtRecord
+        Dim records As List(Of RecordBase) = CType(m_sheet.Sheet, HSSFSheet).Sheet.Records
+        Dim record As SheetExtRecord = records.OfType(Of SheetExtRecord)().FirstOrDefault()
+        If record Is Nothing AndAlso create Then
+            record = New SheetExtRecord()
+            records.Insert(records.Count - 1, record)
+        End If
+        Return record
+    End Function
 End Class
 
 ' Stand-in for Excel's Hyperlinks collection of a sheet.
@@ -270,7 +294,12 @@ Public Class Hyperlinks
             link.Address = Address
             ' NPOI keeps the place of an .xlsx link in Location; its TextMark is not implemented there.
             If place <> "" AndAlso TypeOf link Is XSSFHyperlink Then CType(link, XSSFHyperlink).Location = place
-            If place <> "" AndAlso TypeOf link Is HSSFHyperlink Then link.TextMark = place
+            If place <> "" AndAlso TypeOf link Is HSSFHyperlink Then
+                ' NPOI writes an .xls file link's place only when the record's options say it has one (8).
+                Dim options As FieldInfo = GetType(HyperlinkRecord).GetField("_linkOpts", BindingFlags.NonPublic Or BindingFlags.Instance)
+                options.SetValue(CType(link, HSSFHyperlink).record, CInt(options.GetValue(CType(link, HSSFHyperlink).record)) Or 8)
+                link.TextMark = place
+            End If
         End If
         Anchor.Value = If(TextToDisplay, Address & If(place = "", "", "#" & place))
         Anchor.GetCell(True).Hyperlink = link
