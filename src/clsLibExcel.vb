@@ -254,7 +254,7 @@ Public Class clsLibExcel
 					shinfo.FileName = objBook.Name
 					shinfo.DirName = objBook.Path
 					shinfo.SheetName = objSheet.Name
-					shinfo.Visible = objSheet.Visible
+					shinfo.Visible = (objSheet.Visible = True)
 					alシート一覧.Add(shinfo)
 				End If
 			Next
@@ -298,7 +298,7 @@ Public Class clsLibExcel
 							.FileName = poBook.Name
 							.DirName = poBook.Path
 							.SheetName = objSheet.Name
-							.Visible = objSheet.Visible
+							.Visible = (objSheet.Visible = True)
 						End With
 						alシート一覧.Add(shinfo)
 					End If

@@ -66,7 +66,6 @@ Public Class frmシート管理
         AddHandler lvwシート一覧.ItemCheck, AddressOf EV_ListView_ItemCheck
         AddHandler lvwシート一覧.DoubleClick, AddressOf EV_ListView_DoubleClick
         AddHandler txtファイル名.Validated, AddressOf EV_txtファイル名_Validated
-        AddHandler txtファイル名.Validated, AddressOf EV_txtファイル名_Validated
         AddHandler txtファイル名.DragEnter, AddressOf EV_ファイル名_DragEnter
         AddHandler txtファイル名.DragDrop, AddressOf EV_ファイル名_DragDrop
     End Sub
@@ -132,7 +131,7 @@ Public Class frmシート管理
         ' text differs from the last one loaded.
         If m_strFileName <> txtファイル名.Text Then
             If mblnChanged Then
-                ret = MessageBox.Show("ファイル " & Me.txtファイル名.Text & "の内容は変更されています。" & vbCrLf & "変更を保存しますか?", _
+                ret = MessageBox.Show("ファイル " & m_strFileName & "の内容は変更されています。" & vbCrLf & "変更を保存しますか?", _
                                 "ExcelTools", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 Select Case ret
                     Case Windows.Forms.DialogResult.Cancel
@@ -305,6 +304,7 @@ Public Class frmシート管理
             End If
 
             txtファイル名.Text = ret1(0)
+            m_strFileName = ret1(0)
             getシート一覧()
 
             btn参照.Enabled = True
@@ -353,7 +353,7 @@ Public Class frmシート管理
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            Dim strFileName As String = IO.Path.GetFullPath(Me.txtファイル名.Text)
+            Dim strFileName As String = IO.Path.GetFullPath(m_strFileName)
 
             ' 読み取り専用属性を調べる
             fileattr = IO.File.GetAttributes(strFileName)
@@ -669,7 +669,7 @@ Public Class frmシート管理
                         objLvItem.SubItems.Add(objSheet.Name)
                         objLvItem.SubItems.Add("指定なし")
 
-                        If objSheet.Visible Then
+                        If objSheet.Visible = True Then
                             objLvItem.SubItems.Add("")
                             objLvItem.SubItems(1).ForeColor = Color.Black
                             objLvItem.SubItems(2).ForeColor = Color.Black
@@ -683,7 +683,7 @@ Public Class frmシート管理
 
                         objSheetinfo.OldName = objSheet.Name
                         objSheetinfo.Color = Color.Empty
-                        objSheetinfo.Visible = objSheet.Visible
+                        objSheetinfo.Visible = (objSheet.Visible = True)
 
                         If mobjExcel.getVersion >= 10 Then
                             intColor = objSheet.Tab.Color

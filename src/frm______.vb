@@ -194,6 +194,8 @@ Public Class frm文字検索結果
             oExcelApp.Visible = True
 
             Dim oSheet As Object = oBook.Worksheets.Item(find.SheetName)
+            ' A hidden sheet cannot be activated, so it is shown first, as the prompt above says.
+            oSheet.Visible = True
             oSheet.Activate()
 
             ' The address "$B$2" becomes "B2", and a name's "$A$1:$C$3" becomes "A1:C3".
@@ -406,7 +408,7 @@ Public Class frm文字検索結果
                             If strValue.IndexOf(value) >= 0 Then
                                 Dim shp As New FindResult
                                 shp.SheetName = oSheet.Name
-                                shp.Visible = oSheet.Visible
+                                shp.Visible = (oSheet.Visible = True)
                                 shp.ObjectName = oTextBox.Name
                                 ' For shapes, the row's address is the cell under the shape's
                                 ' top-left corner. The double-click selects that cell first, then
@@ -466,7 +468,7 @@ Public Class frm文字検索結果
                             '見つかった場合
                             Dim cel As New FindResult
                             cel.SheetName = oSheet.Name
-                            cel.Visible = oSheet.Visible
+                            cel.Visible = (oSheet.Visible = True)
                             If dicName.ContainsKey(oHyperlink.Range.Address) Then
                                 cel.ObjectName = dicName.Item(oHyperlink.Range.Address)
                             End If
@@ -520,7 +522,7 @@ Public Class frm文字検索結果
                                 End Try
 
                                 cel.SheetName = oSheet.Name
-                                cel.Visible = oSheet.Visible
+                                cel.Visible = (oSheet.Visible = True)
                                 If dicName.ContainsKey(ObjName) Then
                                     cel.ObjectName = dicName.Item(ObjName)
                                 End If
@@ -555,7 +557,7 @@ Public Class frm文字検索結果
                     Try
                         Dim cel As New FindResult
                         cel.SheetName = oName.RefersToRange.Worksheet.Name
-                        cel.Visible = oBook.Worksheets.Item(cel.SheetName).Visible
+                        cel.Visible = (oBook.Worksheets.Item(cel.SheetName).Visible = True)
                         cel.ObjectName = oName.Name
                         cel.Address = oName.RefersToRange.Address
                         cel.Value = ""
@@ -624,7 +626,7 @@ Public Class frm文字検索結果
                 Dim key As String = lookIn & ":" & oSheet.Name & oFindObj.Address
                 Dim cel As New FindResult
                 cel.SheetName = oSheet.Name
-                cel.Visible = oSheet.Visible
+                cel.Visible = (oSheet.Visible = True)
                 If dicName.ContainsKey(key) Then
                     cel.ObjectName = dicName.Item(key)
                 End If

@@ -161,7 +161,7 @@ Partial Class frm目次シート作成
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(30, 12)
         Me.Label9.TabIndex = 6
-        Me.Label9.Text = "ROW"
+        Me.Label9.Text = "COL"
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label8
@@ -171,7 +171,7 @@ Partial Class frm目次シート作成
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(27, 12)
         Me.Label8.TabIndex = 4
-        Me.Label8.Text = "COL"
+        Me.Label8.Text = "ROW"
         Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'txtシート名
@@ -232,7 +232,7 @@ Partial Class frm目次シート作成
         Me.chkバックアップを作成する.Name = "chkバックアップを作成する"
         Me.chkバックアップを作成する.Size = New System.Drawing.Size(351, 16)
         Me.chkバックアップを作成する.TabIndex = 20
-        Me.chkバックアップを作成する.Text = "バックアップを作成する。（ファイル名 + _ + yyyyMMddhhmmss + .xls）"
+        Me.chkバックアップを作成する.Text = "バックアップを作成する。（ファイル名 + _ + yyyyMMddHHmmss + .xls）"
         Me.chkバックアップを作成する.UseVisualStyleBackColor = true
         '
         'chk付加情報

@@ -234,10 +234,10 @@ Public Class frm目次シート作成
                     If .chkバックアップを作成する.Checked Then
                         strExt = System.IO.Path.GetExtension(strFileName)
                         ' Backup name is the full file name, then "_", then the timestamp, then
-                        ' the extension again, for example "Book.xlsx_yyyyMMddhhmmss.xlsx". hh is
-                        ' a 12-hour clock. File.Copy does not overwrite, so an existing name
+                        ' the extension again, for example "Book.xlsx_yyyyMMddHHmmss.xlsx".
+                        ' File.Copy does not overwrite, so an existing name
                         ' throws before Excel is touched.
-                        strBackupFileName = String.Concat(strFileName, "_", Date.Now.ToString("yyyyMMddhhmmss"), strExt)
+                        strBackupFileName = String.Concat(strFileName, "_", Date.Now.ToString("yyyyMMddHHmmss"), strExt)
                         System.IO.File.Copy(strFileName, strBackupFileName)
                     End If
 

@@ -274,7 +274,7 @@ Partial Class frm目次ファイル作成
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(30, 12)
         Me.Label11.TabIndex = 18
-        Me.Label11.Text = "ROW"
+        Me.Label11.Text = "COL"
         Me.Label11.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label12
@@ -284,7 +284,7 @@ Partial Class frm目次ファイル作成
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(27, 12)
         Me.Label12.TabIndex = 16
-        Me.Label12.Text = "COL"
+        Me.Label12.Text = "ROW"
         Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'txt備考1_列
@@ -348,7 +348,7 @@ Partial Class frm目次ファイル作成
         Me.chkバックアップを作成する.Name = "chkバックアップを作成する"
         Me.chkバックアップを作成する.Size = New System.Drawing.Size(351, 16)
         Me.chkバックアップを作成する.TabIndex = 22
-        Me.chkバックアップを作成する.Text = "バックアップを作成する。（ファイル名 + _ + yyyyMMddhhmmss + .xls）"
+        Me.chkバックアップを作成する.Text = "バックアップを作成する。（ファイル名 + _ + yyyyMMddHHmmss + .xls）"
         Me.chkバックアップを作成する.UseVisualStyleBackColor = True
         '
         'chkシートに連番を設定

@@ -185,8 +185,7 @@ Public Class frm目次ファイル作成
         Try
             strTocFile = txt目次ファイル名.Text
             If strTocFile = "" Then
-                ' hh is the 12-hour clock, so the name has no AM/PM part.
-                strTocFile = "目次" & Date.Now.ToString("yyyyMMddhhmmss") & ".xls"
+                strTocFile = "目次" & Date.Now.ToString("yyyyMMddHHmmss") & ".xls"
             End If
 
             '目次ファイルの保存先を指定する
@@ -245,8 +244,8 @@ Public Class frm目次ファイル作成
                         MsgBox("ファイルを開けませんでした。" & vbCrLf & "[" & strFileName & "]")
                         Exit Sub
                     End If
-                    ' The run stops here only when both sheet numbering and back-links are on.
-                    If varWorkBook.ReadOnly() = True And chkシートに連番を設定.Checked = True And chk戻るリンク作成.Checked = True Then
+                    ' Either option changes and saves the book, so a read-only book stops the run.
+                    If varWorkBook.ReadOnly() = True And (chkシートに連番を設定.Checked = True Or chk戻るリンク作成.Checked = True) Then
                         MsgBox("このファイルは読み取り専用です。" & vbCrLf & "[" & strFileName & "]")
                         Me.lstファイル名.Select()
                         Exit Sub
@@ -261,10 +260,10 @@ Public Class frm目次ファイル作成
                     If chkバックアップを作成する.Checked = True Then
                         strExtension = System.IO.Path.GetExtension(strFileName)
                         ' The stamp goes after the full name, so book.xlsx becomes
-                        ' book.xlsx_yyyyMMddhhmmss.xlsx. The copy is taken before any change is
+                        ' book.xlsx_yyyyMMddHHmmss.xlsx. The copy is taken before any change is
                         ' saved. File.Copy does not overwrite, so an existing backup with the same
                         ' name makes it throw and ends the run.
-                        strBackupFileName = strFileName & "_" & Date.Now.ToString("yyyyMMddhhmmss") & strExtension
+                        strBackupFileName = strFileName & "_" & Date.Now.ToString("yyyyMMddHHmmss") & strExtension
                         System.IO.File.Copy(strFileName, strBackupFileName)
                     End If
 
@@ -277,7 +276,7 @@ Public Class frm目次ファイル作成
                     ' These are rewritten for every file, so they hold the time of the last file.
                     ' The leading apostrophe keeps Excel from turning the text into a date.
                     varBlankWorkBook.Worksheets(1).Cells(1, 1) = "作成日時:"
-                    varBlankWorkBook.Worksheets(1).Cells(1, 2) = "'" & Date.Now.ToString("yyyy/MM/dd hh:mm:ss")
+                    varBlankWorkBook.Worksheets(1).Cells(1, 2) = "'" & Date.Now.ToString("yyyy/MM/dd HH:mm:ss")
 
                     varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 0) = "No"
                     varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 1) = "シート名"

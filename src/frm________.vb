@@ -215,6 +215,7 @@ Public Class frmシートランチャー
                     .lbl詳細.Text = strFileName.ToString
                     .lbl件数.Text = idx.ToString & "/" & lstファイル.Items.Count.ToString
                 End With
+                idx += 1
                 ' Lets the progress labels repaint between workbooks.
                 Application.DoEvents()
 

@@ -263,7 +263,7 @@ Public Class frmシート管理_シートプロパティ
 
         ' 重複チェック
         For intLoopCnt_3 = 0 To Me.mstrNameList.Length - 1
-            If Me.txtシート名.Text.Equals(Me.mstrNameList(intLoopCnt_3)) Then
+            If Me.txtシート名.Text.Equals(Me.mstrNameList(intLoopCnt_3), StringComparison.OrdinalIgnoreCase) Then
                 Call MessageBox.Show( _
                     Me, _
                     "シート名が重複しています。", _

@@ -26,8 +26,6 @@ Public Class SearchTests
     Sub FindsTheTextInCellsShapesCommentsFormulasAndLinks()
         Dim fileName As String = MakeBook()
         Dim form = Ui.Open(New ExcelTools.frm文字検索())
-        Dim shown As New StringWriter()
-        Dim standardOutput As TextWriter = Console.Out
         Dim results As ExcelTools.frm文字検索結果 = Nothing
         Try
             form.txtファイル名.Text = fileName
@@ -48,11 +46,36 @@ Public Class SearchTests
             Assert.Contains("apple", form.cmbSearchString.Items.Cast(Of String))
 
             results.lvwFindResult.Items(1).Selected = True
-            Console.SetOut(shown)
-            Ui.Fire(results.lvwFindResult, "DoubleClick", EventArgs.Empty)
-            Assert.EndsWith("Excel: book.xlsx [S1] Shape 1", shown.ToString().Trim())
+            Assert.EndsWith("Excel: book.xlsx [S1] Shape 1", Ui.ExcelShows(Sub() Ui.Fire(results.lvwFindResult, "DoubleClick", EventArgs.Empty)))
         Finally
-            Console.SetOut(standardOutput)
+            results?.Close()
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub MarksAHitOnAVeryHiddenSheetAndShowsTheSheetToJumpThere()
+        Dim fileName As String = Books.Make(Path.Combine(Folder, "hidden.xlsx"), {"S1", "S2"},
+            Sub(book)
+                Books.Put(book.GetSheet("S2"), 2, 2, "pear")
+                book.SetSheetHidden(1, SheetState.VeryHidden)
+            End Sub)
+        Dim form = Ui.Open(New ExcelTools.frm文字検索())
+        Dim results As ExcelTools.frm文字検索結果 = Nothing
+        Try
+            form.txtファイル名.Text = fileName
+            form.chk非表示.Checked = True
+            form.btnシート一覧更新.PerformClick()
+            form.cmbSearchString.Text = "pear"
+            form.btn検索.PerformClick()
+            results = Application.OpenForms.OfType(Of ExcelTools.frm文字検索結果).Single()
+            Assert.Equal({"hidden.xlsx", "S2", Folder, "*"}, results.lvwFindResult.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(s) s.Text))
+
+            results.lvwFindResult.Items(0).Selected = True
+            Ui.Expect(DialogResult.Yes)
+            Assert.EndsWith("Excel: hidden.xlsx [S2] $B$2", Ui.ExcelShows(Sub() Ui.Fire(results.lvwFindResult, "DoubleClick", EventArgs.Empty)))
+            Assert.Equal({"隠しシートですが隠しシートを表示して開きますか？"}, Ui.Said)
+        Finally
             results?.Close()
             form.Close()
         End Try

@@ -7,8 +7,6 @@ Public Class SheetLauncherTests
         Books.Make(Path.Combine(Folder, "b.xlsx"), {"Sheet1"})
         File.WriteAllText(Path.Combine(Folder, "memo.txt"), "")
         Dim form = Ui.Open(New ExcelTools.frmシートランチャー())
-        Dim shown As New StringWriter()
-        Dim standardOutput As TextWriter = Console.Out
         Try
             Ui.Drop(form.lstファイル, Folder)
             Ui.Drop(form.lstファイル, Path.Combine(Folder, "a.xlsx"))
@@ -21,13 +19,10 @@ Public Class SheetLauncherTests
             Assert.Equal({"隠し|a.xlsx|" & Folder & "|*", "売上|a.xlsx|" & Folder & "|", "Sheet1|b.xlsx|" & Folder & "|"}, rows)
 
             form.lstシート.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "隠し").Selected = True
-            Console.SetOut(shown)
             Ui.Expect(DialogResult.Yes)
-            form.btnシートを開く.PerformClick()
+            Assert.EndsWith("Excel: a.xlsx [隠し] $A$1", Ui.ExcelShows(Sub() form.btnシートを開く.PerformClick()))
             Assert.Equal({"隠しシートですが隠しシートを表示して開きますか？"}, Ui.Said)
-            Assert.EndsWith("Excel: a.xlsx [隠し] $A$1", shown.ToString().Trim())
         Finally
-            Console.SetOut(standardOutput)
             form.Close()
         End Try
     End Sub

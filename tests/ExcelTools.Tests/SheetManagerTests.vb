@@ -46,6 +46,33 @@ Public Class SheetManagerTests
     End Sub
 
     <Fact>
+    Sub SavesTheEditsIntoTheEditedBookWhenAnotherBookIsTyped()
+        Dim folder As String = Books.NewFolder()
+        Dim first As String = Books.Make(Path.Combine(folder, "a.xlsx"), {"A1", "A2"})
+        Dim second As String = Books.Make(Path.Combine(folder, "b.xlsx"), {"B1", "B2"})
+        Dim names = Function(fileName As String) Enumerable.Range(0, 2).Select(Function(i) Books.Read(fileName).GetSheetName(i))
+        Dim prompt As String = "ファイル " & first & "の内容は変更されています。" & vbCrLf & "変更を保存しますか?"
+        Dim form = OpenBook(first)
+        Try
+            SelectRow(form, "A2")
+            form.btn上.PerformClick()
+            form.txtファイル名.Text = second
+            Ui.Expect(DialogResult.Yes, DialogResult.No)
+            Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
+            Assert.Equal({prompt, "反映しますか？"}, Ui.Said)
+
+            Ui.Expect(DialogResult.Yes, DialogResult.Yes)
+            Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
+            Assert.Equal({prompt, "反映しますか？", "Excel文書に反映しました。"}, Ui.Said)
+            Assert.Equal({"A2", "A1"}, names(first))
+            Assert.Equal({"B1", "B2"}, names(second))
+            Assert.Equal({"B1", "B2"}, form.lvwシート一覧.Items.Cast(Of ListViewItem).Select(Function(row) row.SubItems(1).Text))
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Sub ThePropertyDialogRefusesForbiddenAndDuplicateNames()
         Dim form = OpenBook(Books.Make(Path.Combine(Books.NewFolder(), "book.xlsx"), {"A", "B"}))
         Dim stillOpen As New List(Of Boolean)
@@ -53,7 +80,7 @@ Public Class SheetManagerTests
             SelectRow(form, "A")
             Ui.Expect(New Action(Of Form)(Sub(box)
                                               Dim properties = CType(box, ExcelTools.frmシート管理_シートプロパティ)
-                                              For Each name As String In {"a/b", "a／b", "B"}
+                                              For Each name As String In {"a/b", "a／b", "b"}
                                                   properties.txtシート名.Text = name
                                                   properties.btnOK.PerformClick()
                                                   stillOpen.Add(properties.Visible)

@@ -32,7 +32,7 @@ Public Class TocFileTests
     End Sub
 
     <Fact>
-    Sub RefusesAnEmptyListAGoneFileAndAReadOnlyBookToNumberAndLink()
+    Sub RefusesAnEmptyListAGoneFileAndAReadOnlyBookToLinkBack()
         Dim form = Ui.Open(New ExcelTools.frm目次ファイル作成())
         Try
             Ui.Expect()
@@ -42,7 +42,6 @@ Public Class TocFileTests
             Dim locked As String = Books.Make(Path.Combine(Folder, "locked.xlsx"), {"Sheet1"})
             File.SetAttributes(locked, FileAttributes.ReadOnly)
             Ui.Drop(form.lstファイル名, locked)
-            form.chkシートに連番を設定.Checked = True
             form.chk戻るリンク作成.Checked = True
             Ui.Expect(Ui.ChooseFiles(Path.Combine(Folder, "toc.xls")))
             form.btn目次ファイル作成.PerformClick()

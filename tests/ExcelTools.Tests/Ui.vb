@@ -83,6 +83,19 @@ Friend Module Ui
             Function(item) String.Join("|", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(4).Select(Function(s) s.Text)))
     End Function
 
+    ''' <summary>What the Excel stand-in prints while the action runs.</summary>
+    Function ExcelShows(action As Action) As String
+        Dim shown As New StringWriter()
+        Dim standardOutput As TextWriter = Console.Out
+        Console.SetOut(shown)
+        Try
+            action()
+        Finally
+            Console.SetOut(standardOutput)
+        End Try
+        Return shown.ToString().Trim()
+    End Function
+
     ''' <summary>Shows a form and lets it handle its Load and first paint.</summary>
     Function Open(Of T As Form)(form As T) As T
         form.Show()
