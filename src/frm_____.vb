@@ -64,6 +64,7 @@ Public Class frmシート管理
         AddHandler lvwシート一覧.ColumnClick, AddressOf EV_ListView_ColumnClick
         AddHandler lvwシート一覧.MouseDown, AddressOf EV_ListView_MouseDown
         AddHandler lvwシート一覧.ItemCheck, AddressOf EV_ListView_ItemCheck
+        AddHandler lvwシート一覧.ItemChecked, AddressOf EV_ListView_ItemChecked
         AddHandler lvwシート一覧.DoubleClick, AddressOf EV_ListView_DoubleClick
         AddHandler txtファイル名.Validated, AddressOf EV_txtファイル名_Validated
         AddHandler txtファイル名.DragEnter, AddressOf EV_ファイル名_DragEnter
@@ -225,6 +226,18 @@ Public Class frmシート管理
             If e.NewValue <> e.CurrentValue Then
                 e.NewValue = e.CurrentValue
             End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Mono ignores the NewValue set in ItemCheck, so a double-click still toggles the tick; it is
+    ''' put back here. .NET raises no ItemChecked for the change that ItemCheck cancelled.
+    ''' </summary>
+    Private Sub EV_ListView_ItemChecked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs)
+        If mblnDoubleClick Then
+            mblnDoubleClick = False
+            e.Item.Checked = Not e.Item.Checked
+            mblnDoubleClick = True
         End If
     End Sub
 
@@ -518,8 +531,8 @@ Public Class frmシート管理
 
         Dim lvwi As ListViewItem
         Dim idx As Integer
-        ' The clone carries the same Tag, so OldName moves with the row.
-        lvwi = CType(Me.lvwシート一覧.SelectedItems(0).Clone, ListViewItem)
+        ' The item itself is moved, so its Tag (OldName) and sub-items move with the row.
+        lvwi = Me.lvwシート一覧.SelectedItems(0)
         idx = Me.lvwシート一覧.SelectedItems(0).Index
         If idx = 0 Then
             Return
@@ -544,7 +557,7 @@ Public Class frmシート管理
 
         Dim lvwi As ListViewItem
         Dim idx As Integer
-        lvwi = CType(Me.lvwシート一覧.SelectedItems(0).Clone, ListViewItem)
+        lvwi = Me.lvwシート一覧.SelectedItems(0)
         idx = Me.lvwシート一覧.SelectedItems(0).Index
         ' The last row cannot move down, and the first row cannot move up.
         If idx = Me.lvwシート一覧.Items.Count - 1 Then

@@ -33,6 +33,22 @@ Public Class CursorTests
     End Sub
 
     <Fact>
+    Sub RemovesEverySelectedFileFromTheList()
+        Dim fileNames As String() = {MakeBook("a.xlsx"), MakeBook("b.xlsx"), MakeBook("c.xlsx")}
+        Dim form = Ui.Open(New ExcelTools.frmシート内カーソル位置一括設定())
+        Try
+            Ui.Drop(form.lstファイル名, fileNames)
+            form.lstファイル名.ClearSelected()
+            form.lstファイル名.SetSelected(0, True)
+            form.lstファイル名.SetSelected(2, True)
+            form.btn一覧から削除.PerformClick()
+            Assert.Equal({fileNames(1)}, form.lstファイル名.Items.Cast(Of String))
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Sub RefusesABadColumnAndSkipsAReadOnlyBook()
         Dim locked As String = MakeBook("locked.xlsx")
         File.SetAttributes(locked, FileAttributes.ReadOnly)
