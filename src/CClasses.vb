@@ -33,6 +33,19 @@ Public Class CLib
         ArraySort = arr2
     End Function
 
+    ''' <summary>
+    ''' Removes every selected item of the list. The selected indices are copied first, as a removal
+    ''' may clear the selection, and removed from the last to the first, so no removal shifts one
+    ''' still to come.
+    ''' </summary>
+    Public Shared Sub s_選択項目削除(ByVal plst As ListBox)
+        Dim aryIndex(plst.SelectedIndices.Count - 1) As Integer
+        plst.SelectedIndices.CopyTo(aryIndex, 0)
+        For idx As Integer = aryIndex.Length - 1 To 0 Step -1
+            plst.Items.RemoveAt(aryIndex(idx))
+        Next
+    End Sub
+
     Public Shared Function dlgOpen(ByVal pstrTtle As String, ByVal pstrFilter As String) As String()
         Dim dlg As New OpenFileDialog
         With dlg

@@ -451,13 +451,7 @@ Public Class frm目次ファイル作成
     Private Sub do一覧から削除()
         m_intMouseIndex = -1
         If lstファイル名.SelectedIndex >= 0 Then
-            ' The selected indices are copied first, as a removal may clear the selection, and
-            ' removed from the last to the first, so no removal shifts one still to come.
-            Dim aryIndex(lstファイル名.SelectedIndices.Count - 1) As Integer
-            lstファイル名.SelectedIndices.CopyTo(aryIndex, 0)
-            For idx As Integer = aryIndex.Length - 1 To 0 Step -1
-                lstファイル名.Items.RemoveAt(aryIndex(idx))
-            Next
+            Call CLib.s_選択項目削除(lstファイル名)
         End If
 
         s_スクロールバー設定()

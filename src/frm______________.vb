@@ -364,13 +364,7 @@ Public Class frmシート内カーソル位置一括設定
             'removeatの後にselectindexがかわる
             'RemoveAtに順次にするとselectedindex個めからすべて削除
 
-            ' The selected indices are copied first, as a removal may clear the selection, and
-            ' removed from the last to the first, so no removal shifts one still to come.
-            Dim aryIndex(lstファイル名.SelectedIndices.Count - 1) As Integer
-            lstファイル名.SelectedIndices.CopyTo(aryIndex, 0)
-            For idx As Integer = aryIndex.Length - 1 To 0 Step -1
-                lstファイル名.Items.RemoveAt(aryIndex(idx))
-            Next
+            Call CLib.s_選択項目削除(lstファイル名)
         End If
         s_スクロールバー設定()
     End Sub
