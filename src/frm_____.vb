@@ -108,7 +108,7 @@ Public Class frmシート管理
     Private Sub EV_Form_Closing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Dim ret As DialogResult
         If mblnChanged Then
-            ret = MessageBox.Show("ファイル " & Me.txtファイル名.Text & "の内容は変更されています。" & vbCrLf & "変更を保存しますか?", _
+            ret = MessageBox.Show("ファイル " & m_strFileName & "の内容は変更されています。" & vbCrLf & "変更を保存しますか?", _
                             "ExcelTools", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Select Case ret
                 Case Windows.Forms.DialogResult.Cancel
@@ -142,6 +142,7 @@ Public Class frmシート管理
                         Return
                     Case Windows.Forms.DialogResult.Yes
                         If Not do反映() Then
+                            Me.txtファイル名.Text = m_strFileName
                             Return
                         End If
                 End Select

@@ -60,6 +60,8 @@ Public Class SheetManagerTests
             Ui.Expect(DialogResult.Yes, DialogResult.No)
             Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
             Assert.Equal({prompt, "反映しますか？"}, Ui.Said)
+            Assert.Equal(first, form.txtファイル名.Text)
+            form.txtファイル名.Text = second
 
             Ui.Expect(DialogResult.Yes, DialogResult.Yes)
             Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
