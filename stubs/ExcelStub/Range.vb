@@ -90,8 +90,21 @@ Public Class Range
         End Get
     End Property
 
-    ''' <summary>Makes the first cell the sheet's selected cell; it is saved with the book.</summary>
+    ''' <summary>
+    ''' Makes the first cell the sheet's selected cell; it is saved with the book. NPOI keeps an .xls
+    ''' sheet's selected cell in its SELECTION record, which books from other writers may lack; one is
+    ''' then added after the sheet's WINDOW2 record and any SCL or PANE record that follows it.
+    ''' </summary>
     Public Sub [Select]()
+        Dim xlsSheet As InternalSheet = TryCast(m_sheet.Sheet, HSSFSheet)?.Sheet
+        If xlsSheet IsNot Nothing AndAlso xlsSheet.Selection Is Nothing Then
+            Dim place As Integer = xlsSheet.Records.IndexOf(xlsSheet.WindowTwo) + 1
+            While TypeOf xlsSheet.Records(place) Is SCLRecord OrElse TypeOf xlsSheet.Records(place) Is PaneRecord
+                place += 1
+            End While
+            xlsSheet.Selection = New SelectionRecord(m_firstRow, m_firstColumn)
+            xlsSheet.Records.Insert(place, xlsSheet.Selection)
+        End If
         m_sheet.Sheet.ActiveCell = New CellAddress(m_firstRow, m_firstColumn)
         m_sheet.Book.App.Show(m_sheet.Book, m_sheet, Address)
     End Sub
