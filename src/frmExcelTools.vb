@@ -122,8 +122,9 @@ Public Class frmExcelTools
     Private Sub EV_grd機能_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim dgv As DataGridView = CType(sender, DataGridView)
 
-        ' Matched by column Name, so renaming the Button column stops every run button.
-        If dgv.Columns(e.ColumnIndex).Name = "Button" Then
+        ' Matched by column Name, so renaming the Button column stops every run button. A click on
+        ' the column header comes with row -1 and runs nothing.
+        If dgv.Columns(e.ColumnIndex).Name = "Button" And e.RowIndex >= 0 Then
             '機能がある場合
             If dgv.Rows(e.RowIndex).Cells(1).Value <> "" Then
                 doAction(e.RowIndex)
