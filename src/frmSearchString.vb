@@ -25,7 +25,7 @@ Public Class frm文字検索
         AddHandler Me.txtファイル名.DragDrop, AddressOf EV_ファイル名_DragDrop
     End Sub
 
-    Private Sub EV_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EV_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.chkCell.Checked = True
         Me.chkShape.Checked = True
         Me.chkComment.Checked = True

@@ -46,7 +46,7 @@ Public Class frm設定抽出
     '**************************************************
     ' 初期表示
     '**************************************************
-    Private Sub EV_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EV_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' This Excel wrapper is used for sheet listing and is closed in FormClosed, which checks
         ' for Nothing in case Load never ran.
