@@ -663,19 +663,19 @@ Public Class frm文字検索結果
                     End If
                     
                 End If
-                ' FindNext wraps to the top of the used range after the last hit. The loop stops
-                ' when it comes back to firstAddress or when nothing is returned. Without the
-                ' address check it would never end.
-                oFindObj = oSheet.UsedRange.FindNext(After:=oFindObj)
-                If oFindObj Is Nothing Then
-                    Exit Do
-                End If
-                If firstAddress.Equals(oFindObj.Address) Then
-                    Exit Do
-                End If
             Catch ex As Exception
-
+                ' A hit that cannot be read is left out; the search still goes on past it below.
             End Try
+            ' FindNext wraps to the top of the used range after the last hit. The loop stops
+            ' when it comes back to firstAddress or when nothing is returned. Without the
+            ' address check it would never end.
+            oFindObj = oSheet.UsedRange.FindNext(After:=oFindObj)
+            If oFindObj Is Nothing Then
+                Exit Do
+            End If
+            If firstAddress.Equals(oFindObj.Address) Then
+                Exit Do
+            End If
         Loop
 
     End Sub
