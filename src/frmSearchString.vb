@@ -100,6 +100,8 @@ Public Class frm文字検索
                    strFileExt = ".XLSB" Or _
                    strFileExt = ".XLSM" Then
                     Me.txtファイル名.Text = strFilePath
+                    ' The box may never get the focus, so the list is loaded as leaving it would.
+                    Call Me.EV_txtファイル名_Validated(sender, e)
                     Exit For
                 End If
             Next

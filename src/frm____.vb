@@ -133,9 +133,10 @@ Public Class frm設定抽出
                 strEx = strEx.ToUpper
 
                 If strEx = ".XLS" Or strEx = ".XLSX" Or strEx = ".XLSB" Or strEx = ".XLSM" Then
-                    ' Only the text is set here; the sheet list is reloaded when the text box is
-                    ' next validated.
+                    ' The box may never get the focus, so the sheet list is loaded as leaving it
+                    ' would.
                     txtファイル名.Text = strfname
+                    Call EV_txtファイル名_Validated(sender, e)
                     Exit For
                 End If
             Next

@@ -264,18 +264,19 @@ Public Class frmシート管理
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub EV_ファイル名_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragDrop
+    Private Sub EV_ファイル名_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
         Dim sFileName As String
         Dim sExt As String
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Only the first dropped file with an Excel extension is taken, and the extension
-            ' check ignores case. Setting Text alone does not load the sheets; the Validated
-            ' handler does that.
+            ' check ignores case. The box may never get the focus, so the Validated handler is
+            ' called to save the edits and load the sheets, as leaving the box would.
             For Each sFileName In CType(e.Data.GetData(DataFormats.FileDrop), System.Collections.IEnumerable)
                 sExt = System.IO.Path.GetExtension(sFileName).ToUpper
                 Select Case sExt
                     Case ".XLS", ".XLSX", ".XLSB", ".XLSM"
                         txtファイル名.Text = sFileName
+                        EV_txtファイル名_Validated(sender, e)
                         Return
                     Case Else
                 End Select

@@ -115,6 +115,8 @@ Public Class frm目次シート作成
                 '対象の拡張子の時表示する
                 If extName = ".XLS" Or extName = ".XLSX" Or extName = ".XLSB" Or extName = ".XLSM" Then
                     Me.txtファイル名.Text = fileName
+                    ' The box may never get the focus, so the list is loaded as leaving it would.
+                    Call Me.EV_txtファイル名_Validated(sender, e)
                     Exit For
                 End If
             Next

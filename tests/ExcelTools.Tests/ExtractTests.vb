@@ -32,8 +32,7 @@ Public Class ExtractTests
         Dim form = Ui.Open(New ExcelTools.frm設定抽出())
         Dim results As ExcelTools.frm文字検索結果 = Nothing
         Try
-            form.txtファイル名.Text = FileName
-            Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
+            Ui.Drop(form.txtファイル名, FileName)
             form.chkFormulas.Checked = True
             form.chkValidation.Checked = True
             Ui.Expect()

@@ -28,8 +28,7 @@ Public Class SearchTests
         Dim form = Ui.Open(New ExcelTools.frm文字検索())
         Dim results As ExcelTools.frm文字検索結果 = Nothing
         Try
-            form.txtファイル名.Text = fileName
-            Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
+            Ui.Drop(form.txtファイル名, fileName)
             Assert.Equal({"S1", "S2"}, form.lstシート一覧.SelectedItems.Cast(Of String))
             form.lstシート一覧.SetSelected(1, False)
             form.cmbSearchString.Text = "apple"

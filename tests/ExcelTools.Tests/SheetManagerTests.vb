@@ -46,7 +46,7 @@ Public Class SheetManagerTests
     End Sub
 
     <Fact>
-    Sub SavesTheEditsIntoTheEditedBookWhenAnotherBookIsTyped()
+    Sub SavesTheEditsIntoTheEditedBookWhenAnotherBookIsTypedOrDropped()
         Dim folder As String = Books.NewFolder()
         Dim first As String = Books.Make(Path.Combine(folder, "a.xlsx"), {"A1", "A2"})
         Dim second As String = Books.Make(Path.Combine(folder, "b.xlsx"), {"B1", "B2"})
@@ -61,10 +61,9 @@ Public Class SheetManagerTests
             Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
             Assert.Equal({prompt, "反映しますか？"}, Ui.Said)
             Assert.Equal(first, form.txtファイル名.Text)
-            form.txtファイル名.Text = second
 
             Ui.Expect(DialogResult.Yes, DialogResult.Yes)
-            Ui.Fire(form.txtファイル名, "Validated", EventArgs.Empty)
+            Ui.Drop(form.txtファイル名, second)
             Assert.Equal({prompt, "反映しますか？", "Excel文書に反映しました。"}, Ui.Said)
             Assert.Equal({"A2", "A1"}, names(first))
             Assert.Equal({"B1", "B2"}, names(second))

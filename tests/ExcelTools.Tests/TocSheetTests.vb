@@ -74,11 +74,13 @@ Public Class TocSheetTests
 
     <Fact>
     Sub DeletesTheSelectedSheets()
-        Dim fileName As String = Books.Make(Path.Combine(Books.NewFolder(), "book.xlsx"), {"A", "B", "C"})
+        Dim folder As String = Books.NewFolder()
+        Dim fileName As String = Books.Make(Path.Combine(folder, "book.xlsx"), {"A", "B", "C"})
         Dim form = Ui.Open(New ExcelTools.frm目次シート作成())
         Try
-            form.txtファイル名.Text = fileName
+            form.txtファイル名.Text = Books.Make(Path.Combine(folder, "other.xlsx"), {"A", "B", "X"})
             form.btnシート一覧更新.PerformClick()
+            Ui.Drop(form.txtファイル名, fileName)
             form.lstシート一覧.SetSelected(0, True)
             form.lstシート一覧.SetSelected(2, True)
             Ui.Expect(DialogResult.Yes)
