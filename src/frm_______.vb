@@ -270,12 +270,11 @@ Public Class frm目次シート作成
                         End If
                     Next
 
-                    ' Selecting the first sheet makes it the active sheet, so Worksheets.Add
-                    ' inserts the new sheet before it and the new sheet becomes Worksheets(1).
-                    ' Only then is it renamed.
+                    ' The new sheet is added before the first sheet, so it becomes Worksheets(1).
+                    ' Only then is it renamed. Before is given rather than selecting the first
+                    ' sheet, which Excel refuses when that sheet is hidden.
                     objSheets = objBook.Worksheets(1)
-                    objSheets.Select()
-                    objBook.Worksheets.Add()
+                    objBook.Worksheets.Add(Before:=objSheets)
 
                     objSheets = objBook.Worksheets(1)
                     objSheets.Select()

@@ -268,7 +268,8 @@ Public Class frm目次ファイル作成
                     End If
 
 
-                    varWorkBook.Worksheets(1).Select()
+                    ' Excel refuses to select a hidden sheet, so a hidden first sheet is left as it is.
+                    If varWorkBook.Worksheets(1).Visible = True Then varWorkBook.Worksheets(1).Select()
 
                     intRowPos += 1
                     varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 0) = strFileName

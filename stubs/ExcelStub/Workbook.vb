@@ -106,15 +106,14 @@ Public Class Worksheets
         End Get
     End Property
 
-    ''' <summary>A new sheet "SheetN" before the active sheet; it becomes the active sheet.</summary>
-    Public Function Add() As Worksheet
+    ''' <summary>A new sheet "SheetN" before the given sheet; it becomes the active sheet.</summary>
+    Public Function Add(ByVal Before As Worksheet) As Worksheet
         Dim number As Integer = m_book.Book.NumberOfSheets + 1
         Do While m_book.Book.GetSheetIndex("Sheet" & number) >= 0
             number += 1
         Loop
-        Dim activeIndex As Integer = m_book.Book.ActiveSheetIndex
         Dim added As New Worksheet(m_book, m_book.Book.CreateSheet("Sheet" & number))
-        m_book.Book.SetSheetOrder("Sheet" & number, activeIndex)
+        m_book.Book.SetSheetOrder("Sheet" & number, Before.Index - 1)
         added.Activate()
         Return added
     End Function

@@ -4,7 +4,7 @@ Public Class TocFileTests
     <Fact>
     Sub BuildsATocFileOverTwoBooksWithBackLinks()
         Dim first As String = Books.Make(Path.Combine(Folder, "a.xlsx"), {"売上", "経費"})
-        Dim second As String = Books.Make(Path.Combine(Folder, "b.xlsx"), {"Sheet1"})
+        Dim second As String = Books.Make(Path.Combine(Folder, "b.xlsx"), {"隠し", "Sheet1"}, Sub(book) book.SetSheetHidden(0, SheetState.Hidden))
         Dim toc As String = Path.Combine(Folder, "toc.xls")
         Dim form = Ui.Open(New ExcelTools.frm目次ファイル作成())
         Try
