@@ -196,6 +196,9 @@ Public Class frm目次ファイル作成
             txt目次ファイル名.Text = strTocFile
             txt目次ファイル名.Refresh()
 
+            ' The form stays disabled while DoEvents runs below, so the list cannot change
+            ' mid-run. The Finally below enables it again.
+            Me.Enabled = False
             point.X = Me.Location.X + 200
             point.Y = Me.Location.Y + 50
             m_frmInfo = New frmInfo()

@@ -169,6 +169,9 @@ Public Class frmシートランチャー
             Exit Sub
         End If
         Try
+            ' The form stays disabled while DoEvents pumps messages, so the list cannot change
+            ' mid-run. Finally enables it again.
+            Me.Enabled = False
             Dim pt As New Point
             ' Places the progress dialog 200,50 from the form's top-left. A form at (100,80) puts
             ' the dialog at (300,130).
@@ -216,8 +219,10 @@ Public Class frmシートランチャー
                     .lbl件数.Text = idx.ToString & "/" & lstファイル.Items.Count.ToString
                 End With
                 idx += 1
-                ' Lets the progress labels repaint between workbooks.
+                ' Lets the progress labels repaint, and the stop button set gbCancelFlg, between
+                ' workbooks.
                 Application.DoEvents()
+                If m_frmInfo.gbCancelFlg Then Exit For
 
                 Try
 
@@ -261,6 +266,7 @@ Public Class frmシートランチャー
                 m_frmInfo.umEnd()
                 m_frmInfo = Nothing
             End If
+            Me.Enabled = True
         End Try
     End Sub
 

@@ -181,6 +181,9 @@ Public Class frmシート内カーソル位置一括設定
         End If
 
         Try
+            ' The form stays disabled while DoEvents runs below, so the list cannot change
+            ' mid-run; Finally enables it again.
+            Me.Enabled = False
             '処理中フォームの表示
             Dim wLoc As Point
             ' Shows the progress form 200 to the right of and 50 below this form, e.g. a form at

@@ -19,8 +19,10 @@ Public Class CursorTests
             form.txtAct列.Text = "2"
             form.txtAct行.Text = "3"
             Ui.Expect(DialogResult.OK)
+            Ui.DuringRun(Sub(progress) form.btn一覧のクリア.PerformClick())
             form.btn実行.PerformClick()
             Assert.Equal("終了しました", Ui.Said.Last())
+            Assert.Equal(fileNames, form.lstファイル名.Items.Cast(Of String))
 
             For Each fileName As String In fileNames
                 Dim book As IWorkbook = Books.Read(fileName)

@@ -12,6 +12,10 @@ Public Class SheetLauncherTests
             Ui.Drop(form.lstファイル, Path.Combine(Folder, "a.xlsx"))
             Assert.Equal({"a.xlsx", "b.xlsx"}, form.lstファイル.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(n) n))
 
+            Ui.DuringRun(Sub(progress) progress.btnキャンセル.PerformClick())
+            form.btnシート一覧作成.PerformClick()
+            Assert.Empty(form.lstシート.Items)
+
             form.btnシート一覧作成.PerformClick()
             Ui.Fire(form.lstシート, "ColumnClick", New ColumnClickEventArgs(0))
             Ui.Fire(form.lstシート, "ColumnClick", New ColumnClickEventArgs(0))

@@ -14,8 +14,10 @@ Public Class TocFileTests
 
             form.chk戻るリンク作成.Checked = True
             Ui.Expect(Ui.ChooseFiles(toc))
+            Ui.DuringRun(Sub(progress) form.btn一覧のクリア.PerformClick())
             form.btn目次ファイル作成.PerformClick()
             Assert.Equal({"目次ファイルの保存先を指定する", "目次ファイルを作成しました"}, Ui.Said)
+            Assert.Equal({first, second}, form.lstファイル名.Items.Cast(Of String))
 
             Dim sheet As ISheet = Books.Read(toc).GetSheet("目次")
             Assert.Equal("作成日時:", Books.Text(sheet, 1, 1))

@@ -96,6 +96,21 @@ Friend Module Ui
         Return shown.ToString().Trim()
     End Function
 
+    ''' <summary>
+    ''' Runs the action once, at the first message pump while a progress window is open, as a click
+    ''' made during a run would be.
+    ''' </summary>
+    Sub DuringRun(action As Action(Of ExcelTools.frmInfo))
+        Dim watch As New Timer With {.Interval = 1}
+        AddHandler watch.Tick, Sub()
+                                   Dim progress = Application.OpenForms.OfType(Of ExcelTools.frmInfo).FirstOrDefault()
+                                   If progress Is Nothing Then Return
+                                   watch.Dispose()
+                                   action(progress)
+                               End Sub
+        watch.Start()
+    End Sub
+
     ''' <summary>Shows a form and lets it handle its Load and first paint.</summary>
     Function Open(Of T As Form)(form As T) As T
         form.Show()
