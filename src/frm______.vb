@@ -187,8 +187,10 @@ Public Class frm文字検索結果
             End If
 
             ' The prompt comes after the book is opened. Answering No returns before Excel is made
-            ' visible.
+            ' visible, and quits an Excel that no earlier jump has shown, so the book does not stay
+            ' open in it.
             If Not find.Visible AndAlso MsgBox("隠しシートですが隠しシートを表示して開きますか？", MsgBoxStyle.YesNo, Nothing) <> MsgBoxResult.Yes Then
+                If Not oExcelApp.Visible Then mExcel.closeApp()
                 Return
             End If
             oExcelApp.Visible = True

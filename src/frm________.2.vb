@@ -259,6 +259,7 @@ Public Class frm目次ファイル作成
                         .lbl件数.Text = i.ToString & "/" & lstファイル名.Items.Count.ToString
                     End With
                     Application.DoEvents()
+                    If m_frmInfo.gbCancelFlg = True Then Exit Sub
 
                     If chkバックアップを作成する.Checked = True Then
                         strExtension = System.IO.Path.GetExtension(strFileName)
@@ -636,12 +637,14 @@ Public Class frm目次ファイル作成
 
         ' All items are measured again on every call, so that HorizontalExtent follows the longest
         ' path. The scroll bar only appears because HorizontalScrollbar is True in the designer.
+        Dim objGraphics As Graphics = CreateGraphics()
         For intCount = 0 To (lstファイル名.Items.Count - 1)
-            iconSize = CreateGraphics().MeasureString(lstファイル名.Items.Item(intCount).ToString, lstファイル名.Font)
+            iconSize = objGraphics.MeasureString(lstファイル名.Items.Item(intCount).ToString, lstファイル名.Font)
             If maxSize.Width < iconSize.Width Then
                 maxSize.Width = iconSize.Width
             End If
         Next
+        objGraphics.Dispose()
         '水平スクロールバーが出るようにする
         lstファイル名.HorizontalExtent = maxSize.Width
     End Sub

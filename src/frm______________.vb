@@ -526,14 +526,16 @@ Public Class frmシート内カーソル位置一括設定
         Dim i As Integer
         Dim wsizef, wsizeMax As SizeF
         wsizeMax = New SizeF
+        Dim wGraphics As Graphics = Me.CreateGraphics
         For i = 0 To (lstファイル名.Items.Count - 1)
             ' The widest entry sets HorizontalExtent so the scrollbar reaches the end of long
             ' paths, e.g. a widest width of 812.4 gives 812.
-            wsizef = Me.CreateGraphics.MeasureString(lstファイル名.Items(i).ToString, lstファイル名.Font)
+            wsizef = wGraphics.MeasureString(lstファイル名.Items(i).ToString, lstファイル名.Font)
             If wsizeMax.Width < wsizef.Width Then
                 wsizeMax.Width = wsizef.Width
             End If
         Next
+        wGraphics.Dispose()
         lstファイル名.HorizontalExtent = CInt(wsizeMax.Width)
 
     End Sub
