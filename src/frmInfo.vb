@@ -10,13 +10,13 @@ Public Class frmInfo
         lblComment.Text = "キャンセル受付ました。しばらくお待ち下さい。。。。"
     End Sub
 
-    Private Sub frmPrint_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmInfo_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Height stays pinned to the cancel button's bottom plus 35, so resizing only changes
         ' width.
         Me.Height = btnキャンセル.Top + btnキャンセル.Height + 35
     End Sub
 
-    Private Sub frmPrint_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmInfo_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Me.Refresh()
     End Sub
 

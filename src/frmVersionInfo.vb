@@ -37,7 +37,7 @@ Public Class frmVersionInfo
     ''' <summary>
     ''' Opens whatever the label shows, so its text must stay a full URL.
     ''' </summary>
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblHP.LinkClicked
+    Private Sub llblHP_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblHP.LinkClicked
 
         ' リンク先をブラウザで開く
         Process.Start(llblHP.Text)
@@ -47,7 +47,7 @@ Public Class frmVersionInfo
     ''' <summary>
     ''' The label holds a bare address; mailto: is added here to start the mail client.
     ''' </summary>
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblMail.LinkClicked
+    Private Sub llblMail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblMail.LinkClicked
 
 
         ' メールクライアントを呼び出す

@@ -452,9 +452,9 @@ Public Class frmシートランチャー
                 Next
                 For Each ChildfileName As String In Directory.GetFiles(pstrFileName)
                     m_frmInfo.lbl詳細.Text = ChildfileName
-                    ' f_FileAdd2 hands directories back to f_FileAdd, so recursion goes through
+                    ' f_FileAddItem hands directories back to f_FileAdd, so recursion goes through
                     ' both functions.
-                    If f_FileAdd2(ChildfileName) = False Then
+                    If f_FileAddItem(ChildfileName) = False Then
                         Return False
                     End If
                     System.Windows.Forms.Application.DoEvents()
@@ -465,7 +465,7 @@ Public Class frmシートランチャー
             Else
                 'ファイルの場合
                 m_frmInfo.lbl詳細.Text = pstrFileName
-                If f_FileAdd2(pstrFileName) = False Then
+                If f_FileAddItem(pstrFileName) = False Then
                     Return False
                 End If
                 System.Windows.Forms.Application.DoEvents()
@@ -481,7 +481,7 @@ Public Class frmシートランチャー
         Return True
     End Function
 
-    Private Function f_FileAdd2(ByVal pstrFileName As String) As Boolean
+    Private Function f_FileAddItem(ByVal pstrFileName As String) As Boolean
         'ファイル追加
         '·ファイル名指定時：指定ファイルのみ追加
         '·フォルダ指定時：フォルダ内の全てのファイルを追加

@@ -451,7 +451,7 @@ Public Class frmシート内カーソル位置一括設定
                 Next
                 For Each wstrFile In System.IO.Directory.GetFiles(pstrFileName)
                     m_frmInfo.lbl詳細.Text = wstrFile
-                    If Not f_FileAdd2(wstrFile) Then
+                    If Not f_FileAddItem(wstrFile) Then
                         Return False
                     End If
                     Application.DoEvents()
@@ -464,7 +464,7 @@ Public Class frmシート内カーソル位置一括設定
                 Exit Try
             End If
             m_frmInfo.lbl詳細.Text = pstrFileName
-            If Not f_FileAdd2(pstrFileName) Then
+            If Not f_FileAddItem(pstrFileName) Then
                 Return False
             End If
             Application.DoEvents()
@@ -479,7 +479,7 @@ Public Class frmシート内カーソル位置一括設定
         Return True
 
     End Function
-    Private Function f_FileAdd2(ByVal pstrFileName As String) As Boolean
+    Private Function f_FileAddItem(ByVal pstrFileName As String) As Boolean
         Dim wFileAttribute As IO.FileAttributes
         Dim wintCnt As Integer
         Dim wobjExt As Object

@@ -20,7 +20,7 @@ Public Class frm目次ファイル作成
         AddHandler Me.lstファイル名.MouseDown, AddressOf EV_lstFile_MouseDown
     End Sub
 
-    Private Sub frm目次作成_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm目次ファイル作成_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.chk戻るリンク作成.Checked = False
         Me.chkシートに連番を設定.Checked = False
         Me.chkバックアップを作成する.Checked = False
@@ -153,7 +153,7 @@ Public Class frm目次ファイル作成
         Dim i As Integer
         Dim intRowPos As Integer
         Dim intColPos As Integer
-        Dim varCell2 As Object = Nothing
+        Dim varCell As Object = Nothing
         Dim arySheetList As ArrayList = Nothing
 
         Dim strFileName As String
@@ -307,10 +307,10 @@ Public Class frm目次ファイル作成
                             bolChange = True
                         End If
                         strAddress = strFileName & "#'" & strSheetName & "'!A1"
-                        varCell2 = varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 1)
+                        varCell = varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 1)
                         ' The link shows the name the sheet had before numbering. The apostrophe
                         ' keeps a name that looks like a number as text.
-                        varBlankWorkBook.Worksheets(1).Hyperlinks.Add(Anchor:=varCell2, Address:=strAddress, TextToDisplay:="'" & udtSheetInfo.SheetName)
+                        varBlankWorkBook.Worksheets(1).Hyperlinks.Add(Anchor:=varCell, Address:=strAddress, TextToDisplay:="'" & udtSheetInfo.SheetName)
 
                         'ハイパーリンク作成
                         If chk戻るリンク作成.Checked = True Then
@@ -318,8 +318,8 @@ Public Class frm目次ファイル作成
                             ' named 目次. The rename below must keep that name, and the links break
                             ' if the TOC file is moved.
                             strAddress = strTocFile & "#'目次'!A1"
-                            varCell2 = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt行.Text.ToString), Integer.Parse(Me.txt列.Text.ToString))
-                            varWorkBook.Worksheets(strSheetName).Hyperlinks.Add(Anchor:=varCell2, Address:=strAddress, TextToDisplay:="戻る")
+                            varCell = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt行.Text.ToString), Integer.Parse(Me.txt列.Text.ToString))
+                            varWorkBook.Worksheets(strSheetName).Hyperlinks.Add(Anchor:=varCell, Address:=strAddress, TextToDisplay:="戻る")
                             bolChange = True
                         End If
 
@@ -365,7 +365,7 @@ Public Class frm目次ファイル作成
                     MsgBox("エラー：" & ex.ToString)
                     Exit Sub
                 Finally
-                    s_ReleaseComObject(varCell2)
+                    s_ReleaseComObject(varCell)
 
                     Try
                         If Not varWorkBook Is Nothing Then
@@ -422,7 +422,7 @@ Public Class frm目次ファイル作成
             Exit Sub
         Finally
             Try
-                Call s_ReleaseComObject(varCell2)
+                Call s_ReleaseComObject(varCell)
                 If Not varWorkBook Is Nothing Then
                     varWorkBook = Nothing
                 End If
@@ -432,7 +432,7 @@ Public Class frm目次ファイル作成
             Catch ex As Exception
                 '無視
             Finally
-                Call s_ReleaseComObject(varCell2)
+                Call s_ReleaseComObject(varCell)
                 Call s_ReleaseComObject(varWorkBook)
                 Call s_ReleaseComObject(varBlankWorkBook)
 
@@ -555,7 +555,7 @@ Public Class frm目次ファイル作成
                 '指定したフォルダ下のファイルを取得
                 For Each strChild In System.IO.Directory.GetFiles(pstrFileName)
                     m_frmInfo.lbl詳細.Text = strChild
-                    If Not f_FileAdd2(strChild) Then
+                    If Not f_FileAddItem(strChild) Then
                         Return False
                     End If
                     Application.DoEvents()
@@ -566,7 +566,7 @@ Public Class frm目次ファイル作成
             Else
                 '通常ファイル
                 m_frmInfo.lbl詳細.Text = pstrFileName
-                If Not f_FileAdd2(pstrFileName) Then
+                If Not f_FileAddItem(pstrFileName) Then
                     Return False
                 End If
                 Application.DoEvents()
@@ -583,7 +583,7 @@ Public Class frm目次ファイル作成
 
     End Function
 
-    Private Function f_FileAdd2(ByVal pstrFileName As String) As Boolean
+    Private Function f_FileAddItem(ByVal pstrFileName As String) As Boolean
         Dim attr As System.IO.FileAttributes
         Dim i As Integer
         Dim extension As Object
