@@ -229,11 +229,6 @@ Public Class frmシートランチャー
                     objSheetInfoList = m_objExcel.getシート一覧(strFileName, True)
 
                     For Each sheetInfo In objSheetInfoList
-                        With sheetInfo
-                            .FileName = .FileName
-                            .DirName = .DirName
-                            .SheetName = .SheetName
-                        End With
                         sheetItem = New System.Windows.Forms.ListViewItem
                         ' The sheet-open handler casts Tag back to XlSheetInfo, so every row must
                         ' carry one.
@@ -382,8 +377,6 @@ Public Class frmシートランチャー
     Private Sub f_FileAddStart(ByVal pstrFileName() As String)
         'ファイルの追加開始
         Try
-            Dim intCnt As Integer = 1
-
             ' The form stays disabled while DoEvents pumps messages, so no second action can start
             ' mid-load. Finally enables it again.
             Me.Enabled = False
@@ -394,7 +387,6 @@ Public Class frmシートランチャー
             pt.X = Me.Location.X + 200
             pt.Y = Me.Location.Y + 50
 
-            m_frmInfo = New frmInfo
             m_frmInfo.gbCancelFlg = False
             With m_frmInfo
                 .Text = "文書情報読み込み中...."

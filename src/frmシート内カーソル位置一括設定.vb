@@ -138,15 +138,11 @@ Public Class frmシート内カーソル位置一括設定
         Dim wintCnt As Integer
         'excelオブジェクトが格納されている
         Dim wobjExcelBook As Object
-        Dim wblnReMayLeave As Boolean = True
-        Dim wintReMayLeaveCnt As Integer
-        Dim wintReMayLeaveCnt2 As Integer
         wobjExcelBook = New Object
         Dim wstrFileName As String
         Dim wintCol As Integer
         Dim wintRow As Integer
         Dim wobjExcelApp As Object
-        Dim wstrComment As String
 
         Dim wblnReadOnly As Boolean
 
@@ -212,9 +208,6 @@ Public Class frmシート内カーソル位置一括設定
             End If
             wobjExcelApp = m_objExcel.getAppObject()
 
-            wintReMayLeaveCnt2 = 2
-            wintReMayLeaveCnt = 2
-            wstrComment = ""
             For Each wstrFileName In lstファイル名.Items
                 wintCnt = wintCnt + 1
                 'ファイル存在チェック
@@ -383,8 +376,6 @@ Public Class frmシート内カーソル位置一括設定
         Dim wFileName As String
         Dim wLoc As Point
         Try
-            Dim i As Integer
-            i = 1
             ' The form stays disabled while DoEvents runs below, so the list cannot be changed
             ' mid-add; Finally enables it again.
             Me.Enabled = False
@@ -393,7 +384,6 @@ Public Class frmシート内カーソル位置一括設定
             m_frmInfo = New frmInfo
             wLoc.X = Me.Location.X + 200
             wLoc.Y = Me.Location.Y + 50
-            m_frmInfo = New frmInfo
             m_frmInfo.gbCancelFlg = False
             With m_frmInfo
                 .Text = "文書情報読み込み中...."

@@ -166,7 +166,6 @@ Public Class frm目次シート作成
 
     End Sub
     Private Sub doファイルに目次シート追加()
-        Dim blnOK As Boolean = True         'OKフラグ
         Dim objApp As Object = Nothing      'Excelオブジェクト
         Dim objBook As Object = Nothing     'Bookオブジェクト
         Dim objSheets As Object             'worksheetsオブジェクト
@@ -463,13 +462,11 @@ Public Class frm目次シート作成
 
     End Sub
     Private Sub do選択シート削除()
-        Dim blnOK As Boolean = True
         Dim objApp As Object = Nothing
         Dim objBook As Object = Nothing
         Dim objSheets As Object
         Dim strFileName As String
         Dim strMokuji As String
-        Dim aryBackup As System.Collections.ArrayList
         Dim intI As Integer
         Dim strMsg As String
 
@@ -479,7 +476,6 @@ Public Class frm目次シート作成
             With Me
                 strFileName = .txtファイル名.Text.Trim
                 strMokuji = .txtシート名.Text.Trim
-                aryBackup = New System.Collections.ArrayList
 
                 ' An empty selection returns without a message. The table-of-contents sheet name
                 ' must still be filled in, even though deletion does not use it.

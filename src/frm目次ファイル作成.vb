@@ -145,7 +145,6 @@ Public Class frm目次ファイル作成
 
     Private Sub do目次ファイル作成()
 
-        Dim bolRet As Boolean = True
         Dim strTocFile As String
         Dim varWorkBook As New Object
         Dim varBlankWorkBook As Object = Nothing
@@ -470,20 +469,15 @@ Public Class frm目次ファイル作成
 
     Private Sub f_FileAddStart(ByVal pstrFileName() As String)
         Dim strFileName As String
-        Dim intFileCount As Integer
 
         Dim point As System.Drawing.Point
 
         Try     'エラートラップ in
 
-            '初期化
-            intFileCount = 1
-
             ' This form stays disabled while files are added. The Finally below always enables it
             ' again.
             Me.Enabled = False
 
-            m_frmInfo = New frmInfo()
             point.X = Me.Location.X + 200
             point.Y = Me.Location.Y + 50
             '新しいフォームを作成
