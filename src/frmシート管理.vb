@@ -447,7 +447,7 @@ Public Class frmシート管理
                         ' Color.Empty carries no RGB value, so ColorIndex is written instead of
                         ' Color.
                         If objSheetinfo.Color = Color.Empty Then
-                            objXlSheet.Tab.ColorIndex = -4142
+                            objXlSheet.Tab.ColorIndex = CExcelConst.xlNone
                         Else
                             ' RGB packs the channels in the same R + G*256 + B*65536 order that
                             ' the list read back, so an unchanged colour is written back as it

@@ -211,7 +211,7 @@ Public Class frmシート管理_シートプロパティ
         Dim intLoopCnt_3 As Integer     ' ループカウンタ
         ' This matches the text box MaxLength of 31. MaxLength does not limit text assigned in
         ' code, so the length check below is still needed.
-        Const EXCEL_SHEETNM_SIZE As Integer = 31
+        Const EXCEL_SHEETNM_SIZE As Integer = CExcelConst.SHEET_NAME_MAX_LENGTH
 
         If Me.txtシート名.Text.Length = 0 Then
             Call MessageBox.Show( _
