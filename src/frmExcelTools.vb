@@ -181,7 +181,7 @@ Public Class frmExcelTools
             rect.Inflate(-2, -2)
 
             '行番号描画
-            TextRenderer.DrawText(DirectCast(e.Graphics, IDeviceContext),
+            TextRenderer.DrawText(e.Graphics,
                     (e.RowIndex + 1).ToString(), e.CellStyle.Font,
                     rect, e.CellStyle.ForeColor,
                     TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)

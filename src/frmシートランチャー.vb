@@ -215,7 +215,7 @@ Public Class frmシートランチャー
                 End If
 
                 With m_frmInfo
-                    .lbl詳細.Text = strFileName.ToString
+                    .lbl詳細.Text = strFileName
                     .lbl件数.Text = idx.ToString & "/" & lstファイル.Items.Count.ToString
                 End With
                 idx += 1

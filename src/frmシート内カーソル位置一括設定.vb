@@ -153,12 +153,12 @@ Public Class frmシート内カーソル位置一括設定
 
         wintCnt = 0
         ' Only checks that the text is an integer; the range is left to Excel.
-        If Not Integer.TryParse(txtAct列.Text.ToString, wintCol) Then
+        If Not Integer.TryParse(txtAct列.Text, wintCol) Then
             MsgBox("COLが誤っています。")
             txtAct列.Select()
             Exit Sub
         End If
-        If Not Integer.TryParse(txtAct行.Text.ToString, wintCol) Then
+        If Not Integer.TryParse(txtAct行.Text, wintCol) Then
             MsgBox("ROWが誤っています。")
             txtAct行.Select()
             Exit Sub
@@ -253,7 +253,7 @@ Public Class frmシート内カーソル位置一括設定
 
                     '処理中ファイル名と件数をフォームに表示
                     With m_frmInfo
-                        .lbl詳細.Text = wstrFileName.ToString
+                        .lbl詳細.Text = wstrFileName
                         .lbl件数.Text = wintCnt.ToString & "/" & lstファイル名.Items.Count.ToString
                     End With
 
@@ -266,8 +266,8 @@ Public Class frmシート内カーソル位置一括設定
                     For Each wSheetInfo As XlSheetInfo In wSheetList
                         ' Cells takes a 1-based row and column; a zero or negative value raises an
                         ' error, which the Catch below reports before ending the run.
-                        wintRow = Integer.Parse(txtAct行.Text.ToString)
-                        wintCol = Integer.Parse(txtAct列.Text.ToString)
+                        wintRow = Integer.Parse(txtAct行.Text)
+                        wintCol = Integer.Parse(txtAct列.Text)
                         ' The sheet is selected first because a cell can only be selected on the
                         ' active sheet.
                         wobjExcelBook.Worksheets(wSheetInfo.SheetName).Select()

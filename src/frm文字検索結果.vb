@@ -24,20 +24,16 @@ Public Class frm文字検索結果
         Public Property ObjectName As String
         Public Property Address As String
         Public Property Value As String
-        ''' <summary>
-        ''' The type is kept as the enum's number in text form and read back with CInt. For example,
-        ''' Shape is stored as "1".
-        ''' </summary>
         Property Type As TypeEnum
             Get
-                Return CType(CInt(m_type), TypeEnum)
+                Return m_type
             End Get
             Set(value As TypeEnum)
                 m_type = value
             End Set
         End Property
 
-        Private m_type As String
+        Private m_type As TypeEnum
         Public Property Formulas As String
         Public Property Remarks As String
     End Class

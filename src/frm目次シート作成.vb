@@ -336,7 +336,7 @@ Public Class frm目次シート作成
                             ' Integer.Parse throws on a blank or non-numeric row or column. That
                             ' ends the run in the outer Catch with nothing saved. Any existing
                             ' content of the target cell is replaced by the link.
-                            objCells = objSheets.Cells(Integer.Parse(Me.txt行.Text.ToString), Integer.Parse(Me.txt列.Text.ToString))
+                            objCells = objSheets.Cells(Integer.Parse(Me.txt行.Text), Integer.Parse(Me.txt列.Text))
                             objSheets = objBook.Worksheets(strSheet)
                             objSheets.Hyperlinks.Add(Anchor:=objCells, Address:="", SubAddress:=strLink, TextToDisplay:="戻る")
                         End If
@@ -349,7 +349,7 @@ Public Class frm目次シート作成
                                 objSheets = objBook.Worksheets(strSheet)
                                 ' Errors from parsing or reading the remark cell are swallowed,
                                 ' which leaves that table cell blank without stopping the run.
-                                strMsg = objSheets.Cells(Integer.Parse(Me.txt備考1_行.Text.ToString), Integer.Parse(Me.txt備考1_列.Text.ToString)).Value
+                                strMsg = objSheets.Cells(Integer.Parse(Me.txt備考1_行.Text), Integer.Parse(Me.txt備考1_列.Text)).Value
 
                                 objSheets = objBook.Worksheets(strMokuji)
                                 objSheets.Cells(intK, intI + 2) = strMsg
@@ -362,7 +362,7 @@ Public Class frm目次シート作成
                             '########################
                             Try
                                 objSheets = objBook.Worksheets(strSheet)
-                                strMsg = objSheets.Cells(Integer.Parse(Me.txt備考2_行.Text.ToString), Integer.Parse(Me.txt備考2_列.Text.ToString)).Value
+                                strMsg = objSheets.Cells(Integer.Parse(Me.txt備考2_行.Text), Integer.Parse(Me.txt備考2_列.Text)).Value
 
                                 objSheets = objBook.Worksheets(strMokuji)
                                 objSheets.Cells(intK, intI + 3) = strMsg

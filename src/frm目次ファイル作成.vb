@@ -254,7 +254,7 @@ Public Class frm目次ファイル作成
                     End If
 
                     With m_frmInfo
-                        .lbl詳細.Text = strFileName.ToString
+                        .lbl詳細.Text = strFileName
                         .lbl件数.Text = i.ToString & "/" & lstファイル名.Items.Count.ToString
                     End With
                     Application.DoEvents()
@@ -317,7 +317,7 @@ Public Class frm目次ファイル作成
                             ' named 目次. The rename below must keep that name, and the links break
                             ' if the TOC file is moved.
                             strAddress = strTocFile & "#'目次'!A1"
-                            varCell = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt行.Text.ToString), Integer.Parse(Me.txt列.Text.ToString))
+                            varCell = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt行.Text), Integer.Parse(Me.txt列.Text))
                             varWorkBook.Worksheets(strSheetName).Hyperlinks.Add(Anchor:=varCell, Address:=strAddress, TextToDisplay:="戻る")
                             bolChange = True
                         End If
@@ -326,14 +326,14 @@ Public Class frm目次ファイル作成
                             ' An empty or non-numeric position, or a cell that cannot be read,
                             ' leaves the remark blank without a message.
                             Try
-                                str備考1 = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt備考1_行.Text.ToString), Integer.Parse(Me.txt備考1_列.Text.ToString)).Value()
+                                str備考1 = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt備考1_行.Text), Integer.Parse(Me.txt備考1_列.Text)).Value()
                                 varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 2) = str備考1
                             Catch ex As Exception
 
                             End Try
 
                             Try
-                                str備考2 = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt備考2_行.Text.ToString), Integer.Parse(Me.txt備考2_列.Text.ToString)).Value()
+                                str備考2 = varWorkBook.Worksheets(strSheetName).Cells(Integer.Parse(Me.txt備考2_行.Text), Integer.Parse(Me.txt備考2_列.Text)).Value()
                                 varBlankWorkBook.Worksheets(1).Cells(intRowPos, intColPos + 3) = str備考2
                             Catch ex As Exception
 
