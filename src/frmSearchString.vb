@@ -80,12 +80,12 @@ Public Class frm文字検索
     '----------------------------------------------
     'ファイルをドラッグアンドドロップ(ドロップ値をエクセルファイルに限定)
     '----------------------------------------------
-    Private Sub EV_ファイル名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragEnter
+    Private Sub EV_ファイル名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         ' Any drag is accepted here; the file type is checked only on drop.
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub EV_ファイル名_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragDrop
+    Private Sub EV_ファイル名_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         Dim strFilePath As String
         Dim strFileExt As String
 

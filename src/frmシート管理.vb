@@ -259,7 +259,7 @@ Public Class frmシート管理
 #End Region
 
 #Region "ドロップイベント"
-    Private Sub EV_ファイル名_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragEnter
+    Private Sub EV_ファイル名_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
         ' Any drag is accepted here; the dropped files are filtered on drop.
         e.Effect = DragDropEffects.All
     End Sub

@@ -95,12 +95,12 @@ Public Class frm目次シート作成
             Call Me.showシート一覧(Me.txtファイル名.Text, Me.chk非表示.Checked)
         End If
     End Sub
-    Private Sub EV_ファイル名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragEnter
+    Private Sub EV_ファイル名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         ' Every drag is accepted; filtering by extension happens on drop.
         e.Effect = DragDropEffects.All
 
     End Sub
-    Private Sub EV_ファイル名_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragDrop
+    Private Sub EV_ファイル名_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         Dim fileName As String
         Dim extName As String
 

@@ -27,7 +27,6 @@ Public Class frm設定抽出
         AddHandler btn抽出.Click, AddressOf EV_Button_Click
         AddHandler btnシート一覧更新.Click, AddressOf EV_Button_Click
         AddHandler txtファイル名.Validated, AddressOf EV_txtファイル名_Validated
-        AddHandler txtファイル名.Validated, AddressOf EV_txtファイル名_Validated
         AddHandler txtファイル名.DragEnter, AddressOf EV_ファイル名_DragEnter
         AddHandler txtファイル名.DragDrop, AddressOf EV_ファイル名_DragDrop
     End Sub
@@ -112,7 +111,7 @@ Public Class frm設定抽出
     '*************************************************
     ' イベント：ファイルドラッグイベント
     '*************************************************
-    Private Sub EV_ファイル名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragEnter
+    Private Sub EV_ファイル名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
 
         ' Every drag is accepted here, and files are filtered by extension only on drop.
         e.Effect = DragDropEffects.All
@@ -122,7 +121,7 @@ Public Class frm設定抽出
     '*************************************************
     ' イベント：ファイルドロップイベント
     '*************************************************
-    Private Sub EV_ファイル名_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtファイル名.DragDrop
+    Private Sub EV_ファイル名_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         Dim strfname As String
         Dim strEx As String
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
