@@ -158,7 +158,7 @@ Public Class frmシート内カーソル位置一括設定
             txtAct列.Select()
             Exit Sub
         End If
-        If Not Integer.TryParse(txtAct行.Text, wintCol) Then
+        If Not Integer.TryParse(txtAct行.Text, wintRow) Then
             MsgBox("ROWが誤っています。")
             txtAct行.Select()
             Exit Sub
