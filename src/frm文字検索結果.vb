@@ -458,7 +458,7 @@ Public Class frm文字検索結果
                                 Continue For
                             End If
                             ' The link match ignores case, but Like also treats *, ?, # and [ in
-                            ' the search text as wildcards. Shape text at 648 is matched
+                            ' the search text as wildcards. Shape text above is matched
                             ' case-sensitively with IndexOf instead.
                             If Not address.ToLower Like "*" & value.ToLower & "*" Then
                                 Continue For
