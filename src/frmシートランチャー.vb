@@ -418,6 +418,9 @@ Public Class frmシートランチャー
                 .umEnd()
             End With
             m_frmInfo = Nothing
+            ' Enabling the form repaints the list at once, so the caller's update of the list ends
+            ' first: Mono paints rows added during an update from places it has not laid out yet.
+            lstファイル.EndUpdate()
             Me.Enabled = True
             Me.Focus()
         End Try

@@ -55,4 +55,19 @@ Public Class SheetLauncherTests
             form.Close()
         End Try
     End Sub
+
+    <Fact>
+    Sub ListsTheSheetsOfTwentyBooksAddedAtOnce()
+        Dim paths As String() = Enumerable.Range(1, 20).Select(Function(n) Books.Make(Path.Combine(Folder, $"b{n:00}.xlsx"), {"Sheet1"})).ToArray()
+        Dim form = Ui.Open(New ExcelTools.frmシートランチャー())
+        Try
+            Ui.Expect(Ui.ChooseFiles(paths))
+            ' Adding prints nothing: Mono reports a fault in painting the list there, then ends the program.
+            Assert.Empty(Ui.ExcelShows(Sub() form.btn追加.PerformClick()))
+            form.btnシート一覧作成.PerformClick()
+            Assert.Equal(paths, form.lstシート.Items.Cast(Of ListViewItem).Select(Function(i) Path.Combine(i.SubItems(2).Text, i.SubItems(1).Text)))
+        Finally
+            form.Close()
+        End Try
+    End Sub
 End Class
