@@ -114,12 +114,10 @@ Public Class frmシートランチャー
     Private Sub do追加()
         Dim strFileNames() As String = CLib.dlgOpen("ファイルを開く", "EXCELファイル(*.xls,*.xlsx,*.xlsm,*.xlsb)|*.xls;*.xlsx;*.xlsm;*.xlsb")
         If strFileNames IsNot Nothing Then
-            lstファイル.BeginUpdate()
             f_FileAddStart(strFileNames)
             If lstファイル.Items.Count > 0 Then
                 lstファイル.Items(0).Selected = True
             End If
-            lstファイル.EndUpdate()
         End If
     End Sub
 
@@ -277,12 +275,10 @@ Public Class frmシートランチャー
     Private Sub EV_lstFile_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         Dim strFileNames() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
 
-        lstファイル.BeginUpdate()
         f_FileAddStart(CLib.ArraySort(strFileNames))
         If lstファイル.Items.Count > 0 Then
             lstファイル.Items(0).Selected = True
         End If
-        lstファイル.EndUpdate()
     End Sub
 
     Private Sub EV_lstFile_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -418,9 +414,6 @@ Public Class frmシートランチャー
                 .umEnd()
             End With
             m_frmInfo = Nothing
-            ' Enabling the form repaints the list at once, so the caller's update of the list ends
-            ' first: Mono paints rows added during an update from places it has not laid out yet.
-            lstファイル.EndUpdate()
             Me.Enabled = True
             Me.Focus()
         End Try

@@ -57,13 +57,20 @@ Public Class SheetLauncherTests
     End Sub
 
     <Fact>
-    Sub ListsTheSheetsOfTwentyBooksAddedAtOnce()
-        Dim paths As String() = Enumerable.Range(1, 20).Select(Function(n) Books.Make(Path.Combine(Folder, $"b{n:00}.xlsx"), {"Sheet1"})).ToArray()
+    Sub ListsTheSheetsOfSixteenBooksAndMoreAddedWhileTheListIsRepainted()
+        Dim paths As String() = Enumerable.Range(1, 37).Select(Function(n) Books.Make(Path.Combine(Folder, $"b{n:00}.xlsx"), {"Sheet1"})).ToArray()
         Dim form = Ui.Open(New ExcelTools.frmシートランチャー())
         Try
-            Ui.Expect(Ui.ChooseFiles(paths))
-            ' Adding prints nothing: Mono reports a fault in painting the list there, then ends the program.
+            Ui.Expect(Ui.ChooseFiles(paths.Take(16).ToArray()))
+            form.btn追加.PerformClick()
+            ' Then 1 more by 追加 and 20 more by a drop, each while the list is repainted, as when the
+            ' closed file dialog uncovers it. Adding prints nothing: Mono reports a fault in painting
+            ' the list there, then ends the program.
+            Ui.Expect(Ui.ChooseFiles(paths(16)))
+            Ui.DuringRun(Sub(progress) form.lstファイル.Refresh())
             Assert.Empty(Ui.ExcelShows(Sub() form.btn追加.PerformClick()))
+            Ui.DuringRun(Sub(progress) form.lstファイル.Refresh())
+            Assert.Empty(Ui.ExcelShows(Sub() Ui.Drop(form.lstファイル, paths.Skip(17).ToArray())))
             form.btnシート一覧作成.PerformClick()
             Assert.Equal(paths, form.lstシート.Items.Cast(Of ListViewItem).Select(Function(i) Path.Combine(i.SubItems(2).Text, i.SubItems(1).Text)))
         Finally
